@@ -1,0 +1,51 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DisplayDoubleMeterCorrectionFactor As Iocomp.Instrumentation.Standard.DisplayDouble
+    Friend WithEvents btnChangeCorrectionFactor As System.Windows.Forms.Button
+    Friend WithEvents TabRemoteToolTests As System.Windows.Forms.TabPage
+    Friend WithEvents btnSelectTest As System.Windows.Forms.Button
+    Friend WithEvents EditStringRemoteToolTestToolSerialNo As Iocomp.Instrumentation.Standard.EditString
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents EditStringRemoteToolTestTestName As Iocomp.Instrumentation.Standard.EditString
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents EditStringRemoteToolTestSensorModel As Iocomp.Instrumentation.Standard.EditString
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents btnStopTest As System.Windows.Forms.Button
+    Friend WithEvents btnStartTest As System.Windows.Forms.Button
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents SevenSegmentIntegerRemoteToolTestDataPoints As Iocomp.Instrumentation.Standard.SevenSegmentInteger
+    Friend WithEvents DisplayStringRemoteToolTestResponse As Iocomp.Instrumentation.Standard.DisplayString
+    Friend WithEvents SwitchLeverLTTSensor As Iocomp.Instrumentation.Professional.SwitchLever
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents lblToolTestsNoOfDatapoints As System.Windows.Forms.Label
+    Friend WithEvents EditIntegerToolTestsNoOfDatapoints As Iocomp.Instrumentation.Standard.EditInteger
+    Friend WithEvents lblToolTestsPercentageOfFullScale As System.Windows.Forms.Label
+    Friend WithEvents btnDeleteToolCalibration As System.Windows.Forms.Button
+    Friend WithEvents TabUniversalControl As System.Windows.Forms.TabPage
+    Friend WithEvents cbMeterMode As System.Windows.Forms.ComboBox
+    Friend WithEvents lblMeterMode As System.Windows.Forms.Label
+    Friend WithEvents cbMeterFilter As System.Windows.Forms.ComboBox
+    Friend WithEvents lblFilter As System.Windows.Forms.Label
+    Friend WithEvents cbMuxPosition As System.Windows.Forms.ComboBox
+    Friend WithEvents lblMuxPosition As System.Windows.Forms.Label
+    Friend WithEvents cbMeterUnits As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUnits As System.Windows.Forms.Label
+    Friend WithEvents cbLTTSensorPosition As System.Windows.Forms.ComboBox
+    Friend WithEvents lblLTTSensor As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDownMeterMinFirstPeak As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cbMeterSensitivity As System.Windows.Forms.ComboBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents cbMeterDirection As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblMeterDeviceSerialNo As System.Windows.Forms.Label
+    Friend WithEvents btnChangeMeterSerialNo As System.Windows.Forms.Button
+    Friend WithEvents btnReadMeterSerialNo As System.Windows.Forms.Button
+    Friend WithEvents ModeComboBoxPlotAvg As Iocomp.Instrumentation.Standard.ModeComboBox
+End Class
