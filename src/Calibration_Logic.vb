@@ -318,6 +318,7 @@ Module Calibration_Logic
             ' Must follow CalcCalibrationValues, because the sheet row shows the computed slopes,
             ' offsets, deadbands and zero point.
             DisplayCalibrationResults()
+            StoreCalibrationResults()
 
             ' The state is set before sending so that the meter's reply is handled by the
             ' WRITING_CALIBRATION_DATA1 case.

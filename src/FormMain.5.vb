@@ -409,7 +409,7 @@ Partial Public Class FormMain
             End If
 
             If EditStringToolTestsSensorModel.Value.AsString = String.Empty Then
-                MsgBox(ResMgr.GetString("EnterSensorModelFirst", System.Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, ResMgr.GetString("FileSaveError", System.Globalization.CultureInfo.CurrentCulture))
+                MsgBox(ResMgr.GetString("EnterASensorModelFirst", System.Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, ResMgr.GetString("FileSaveError", System.Globalization.CultureInfo.CurrentCulture))
                 Exit Sub
             End If
 

@@ -139,7 +139,7 @@ Module Meter_Calibration
                         SendCalibrationMode(1)
                         SendTransducerType(1)
                         FormMain.rtbMeterCalInstructions.Text = FormMain.ResMgr.GetString("ConnectMeterCalibrationFixture", Globalization.CultureInfo.CurrentCulture)
-                        FormMain.rtbMeterCalInstructions.Text += vbCrLf + FormMain.ResMgr.GetString("SetSwitchToZeroPosition.", Globalization.CultureInfo.CurrentCulture)
+                        FormMain.rtbMeterCalInstructions.Text += vbCrLf + FormMain.ResMgr.GetString("SetSwitchToZeroPosition", Globalization.CultureInfo.CurrentCulture)
                         FormMain.rtbMeterCalInstructions.Text += vbCrLf + FormMain.ResMgr.GetString("PressContinueButtonWhenReady", Globalization.CultureInfo.CurrentCulture)
                         FormMain.btnStartMeterCal.Text = FormMain.ResMgr.GetString("Continue1", Globalization.CultureInfo.CurrentCulture)
                         CalibrationState = CALIBRATION_STATES.WAITING_FOR_ZERO
@@ -202,7 +202,7 @@ Module Meter_Calibration
                     intReadings(BRIDGE_ZERO_READING) = NewADCounts
                     SendTransducerType(1)
                     Beep()
-                    FormMain.rtbMeterCalInstructions.Text = FormMain.ResMgr.GetString("SetSwitchToReferencePosition.", Globalization.CultureInfo.CurrentCulture)
+                    FormMain.rtbMeterCalInstructions.Text = FormMain.ResMgr.GetString("SetSwitchToReferencePosition", Globalization.CultureInfo.CurrentCulture)
                     FormMain.rtbMeterCalInstructions.Text += vbCrLf + FormMain.ResMgr.GetString("PressContinueButtonWhenReady", Globalization.CultureInfo.CurrentCulture)
                     FormMain.btnStartMeterCal.Text = FormMain.ResMgr.GetString("Continue1", Globalization.CultureInfo.CurrentCulture)
                     ' blnWaitingForData is left False here, so readings are ignored until the
@@ -345,7 +345,7 @@ Module Meter_Calibration
             FormMain.FpSpread2.SetViewportTopRow(0, FormMain.FpSpread2.ActiveSheet.RowCount - FormMain.FpSpread2.GetViewportPreferredHeight(0))
         End If
 
-        FormMain.btnPrintResults.Enabled = True
+        FormMain.btnPrintMeterCalResults.Enabled = True
     End Sub
 
     Private Sub StoreCalibrationResults()

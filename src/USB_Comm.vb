@@ -466,7 +466,7 @@ Module USB_Comm
             ' Statuses 1 and 2 are both successful deletes, from tool memory and from meter
             ' memory.
             Case 1
-                MsgBox(FormMain.ResMgr.GetString("CalibrationDeletedFromToolemory", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Information, FormMain.ResMgr.GetString("DeleteCalibration", Globalization.CultureInfo.CurrentCulture))
+                MsgBox(FormMain.ResMgr.GetString("CalibrationDeletedFromToolMemory", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Information, FormMain.ResMgr.GetString("DeleteCalibration", Globalization.CultureInfo.CurrentCulture))
             Case 2
                 MsgBox(FormMain.ResMgr.GetString("CalibrationDeletedFromMeterMemory", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Information, FormMain.ResMgr.GetString("DeleteCalibration", Globalization.CultureInfo.CurrentCulture))
             Case 3
