@@ -1,0 +1,209 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Plays the meter's side over TCP on 127.0.0.1, where the USB driver stand-in reaches it. Every
+''' request is recorded; a reply is looked up by the request's command character.
+''' </summary>
+Public Class Meter
+    Private Shared ReadOnly m_Requests As New List(Of String)
+    Private Shared m_Client As Socket
+    Public Shared Port As Integer
+    ''' <summary>Replies by command character: Nothing leaves the request unanswered; none gets "c,1".</summary>
+    Public Shared ReadOnly Replies As New Concurrent.ConcurrentDictionary(Of Char, Func(Of String, String))
+    ''' <summary>The A/D counts that the status reply carries.</summary>
+    Public Shared Counts As Integer = 1234
+
+    Public Shared Sub Start()
+        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
+        Listener.Start()
+        Port = CType(Listener.LocalEndpoint, IPEndPoint).Port
+        Dim Worker As New Thread(Sub() Serve(Listener)) With {.IsBackground = True}
+        Worker.Start()
+    End Sub
+
+    Public Shared Sub Reset()
+        Replies.Clear()
+        Replies("C"c) = Function(r) "C,1.05"
+        Replies("D"c) = Function(r) "E," & Counts & ",12.50,Nm"
+        Replies("_"c) = Function(r) "_,3"
+        For Each Acknowledged As Char In "LPXi"
+            Replies(Acknowledged) = Function(r) "A"
+        Next
+        Counts = 1234
+        SyncLock m_Requests
+            m_Requests.Clear()
+        End SyncLock
+    End Sub
+
+    Private Shared Sub Serve(ByVal Listener As TcpListener)
+        Do
+            m_Client = Listener.AcceptSocket()
+            Dim Request As New Text.StringBuilder
+            Dim Data(0) As Byte
+            Try
+                While m_Client.Receive(Data) = 1
+                    Dim c As Char = ChrW(Data(0))
+                    If c = vbLf Then
+                        Request.Clear()
+                    ElseIf c = vbCr Then
+                        Dim strRequest As String = Request.ToString()
+                        SyncLock m_Requests
+                            m_Requests.Add(strRequest)
+                        End SyncLock
+                        Dim Answer As Func(Of String, String) = Nothing
+                        Dim strReply As String = If(Replies.TryGetValue(strRequest(0), Answer), Answer(strRequest), strRequest(0) & ",1")
+                        If strReply IsNot Nothing Then Send(vbLf & strReply & vbCr)
+                    Else
+                        Request.Append(c)
+                    End If
+                End While
+            Catch ex As SocketException
+            End Try
+        Loop
+    End Sub
+
+    ''' <summary>Sends bytes to the program as the meter would.</summary>
+    Public Shared Sub Send(ByVal Data As String)
+        m_Client.Send(Text.Encoding.GetEncoding(28591).GetBytes(Data))
+    End Sub
+
+    ''' <summary>The requests received so far whose command character is Command.</summary>
+    Public Shared Function Requests(ByVal Command As Char) As List(Of String)
+        SyncLock m_Requests
+            Return m_Requests.FindAll(Function(r) r(0) = Command)
+        End SyncLock
+    End Function
+End Class
+
+''' <summary>
+''' The program's window, started once as the program starts (with /cfg on its command line) on a
+''' thread of its own; the tests act on it as a user would, through that thread.
+''' </summary>
+Public Module Ui
+    Private m_Form As FormMain
+    Private ReadOnly m_Started As New ManualResetEvent(False)
+    Public ReadOnly DataPath As String = Application.UserAppDataPath
+
+    ''' <summary>The program's main window, started and online with the meter.</summary>
+    Public Function Program() As FormMain
+        SyncLock m_Started
+            If m_Form Is Nothing Then
+                Meter.Start()
+                Meter.Reset()
+                Environment.SetEnvironmentVariable("METER_ADDRESS", "127.0.0.1:" & Meter.Port)
+                Environment.SetEnvironmentVariable("METER_DESCRIPTION", "Cytavex Torque Meter")
+                Environment.SetEnvironmentVariable("METER_SERIAL", "FT1234")
+                Dim UiThread As New Thread(AddressOf RunProgram) With {.IsBackground = True}
+                UiThread.SetApartmentState(ApartmentState.STA)
+                UiThread.Start()
+                m_Started.WaitOne()
+            End If
+        End SyncLock
+        Meter.Reset()
+        WaitFor(Function() USB_Comm.MeterOnline(0) AndAlso Not USB_Comm.WaitingForResponse())
+        Return m_Form
+    End Function
+
+    Private Sub RunProgram()
+        Dim App As TorqueMeterInterface_Program.My.MyApplication = TorqueMeterInterface_Program.My.MyProject.Application
+        GetType(Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .SetValue(App, New ObjectModel.ReadOnlyCollection(Of String)({"/cfg"}))
+        m_Form = TorqueMeterInterface_Program.My.MyProject.Forms.FormMain
+        m_Form.Show()
+        m_Started.Set()
+        Application.Run()
+    End Sub
+
+    ''' <summary>Runs F on the program's thread and returns its result.</summary>
+    Public Function [Get](Of T)(ByVal F As Func(Of T)) As T
+        Return CType(m_Form.Invoke(F), T)
+    End Function
+
+    ''' <summary>Runs A on the program's thread and waits for it (it must open no dialog).</summary>
+    Public Sub [Do](ByVal A As Action)
+        m_Form.Invoke(A)
+    End Sub
+
+    ''' <summary>Starts A on the program's thread without waiting, as a click that opens a dialog.</summary>
+    Public Sub Post(ByVal A As Action)
+        m_Form.BeginInvoke(A)
+    End Sub
+
+    Public Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Double = 15)
+        Dim Deadline As Date = Date.Now.AddSeconds(Seconds)
+        While Not [Get](Condition)
+            If Date.Now > Deadline Then Throw New TimeoutException("condition not met in " & Seconds & " s; open: " & [Get](AddressOf OpenDialogs))
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>Waits for a dialog of the program to open and returns it.</summary>
+    Public Function Dialog(Optional ByVal Seconds As Double = 15) As Form
+        Dim Found As Form = Nothing
+        WaitFor(Function()
+                    For Each f As Form In Application.OpenForms
+                        If f IsNot m_Form AndAlso f.Visible Then Found = f
+                    Next
+                    Return Found IsNot Nothing
+                End Function, Seconds)
+        Return Found
+    End Function
+
+    Private Function OpenDialogs() As String
+        Dim Names As String = ""
+        For Each f As Form In Application.OpenForms
+            If f IsNot m_Form Then Names &= "[" & f.Text & If(f.GetType().Name = "MessageBoxForm", ": " & Message(f), "") & "] "
+        Next
+        Return Names
+    End Function
+
+    ''' <summary>The text of a message box.</summary>
+    Public Function Message(ByVal Box As Form) As String
+        Return CStr(Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box))
+    End Function
+
+    Public Function Find(Of T As Control)(ByVal Parent As Control, Optional ByVal Text As String = Nothing, Optional ByVal Test As Func(Of T, Boolean) = Nothing) As T
+        For Each Child As Control In Parent.Controls
+            If TypeOf Child Is T AndAlso (Text Is Nothing OrElse Child.Text.Replace("&", "") = Text) AndAlso (Test Is Nothing OrElse Test(CType(Child, T))) Then Return CType(Child, T)
+            Dim Inner As T = Find(Of T)(Child, Text, Test)
+            If Inner IsNot Nothing Then Return Inner
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Presses the dialog's button that reads Text, waits for the dialog to close and returns what it showed.</summary>
+    Public Function Press(ByVal Box As Form, ByVal Text As String) As String
+        Dim Shown As String = [Get](Function() If(Box.GetType().Name = "MessageBoxForm", Message(Box), Box.Text))
+        [Do](Sub() Find(Of Button)(Box, Text).PerformClick())
+        WaitFor(Function() Not Box.Visible)
+        Return Shown
+    End Function
+
+    ''' <summary>Answers the next message box with the button that reads Text and returns its message.</summary>
+    Public Function Answer(Optional ByVal Text As String = "OK") As String
+        Return Press(Dialog(), Text)
+    End Function
+
+    ''' <summary>Types into the dialog's first text field (a password, a file name) and presses Text.</summary>
+    Public Sub TypeAndPress(ByVal Typed As String, ByVal Text As String)
+        Dim Box As Form = Dialog()
+        [Do](Sub()
+                 Dim Field As Control = If(CType(Find(Of TextBox)(Box), Control), Find(Of ComboBox)(Box, Test:=Function(c) c.DropDownStyle = ComboBoxStyle.DropDown))
+                 Field.Text = Typed
+             End Sub)
+        Press(Box, Text)
+    End Sub
+
+    ''' <summary>Waits until the meter has been sent N requests of this command.</summary>
+    Public Function Sent(ByVal Command As Char, Optional ByVal N As Integer = 1) As List(Of String)
+        Dim Deadline As Date = Date.Now.AddSeconds(15)
+        While Meter.Requests(Command).Count < N
+            If Date.Now > Deadline Then Throw New TimeoutException("no " & Command & " request")
+            Thread.Sleep(50)
+        End While
+        Return Meter.Requests(Command)
+    End Function
+End Module
