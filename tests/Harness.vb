@@ -29,6 +29,7 @@ Public Class Meter
         Replies("C"c) = Function(r) "C,1.05"
         Replies("D"c) = Function(r) "E," & Counts & ",12.50,Nm"
         Replies("_"c) = Function(r) "_,3"
+        Replies("V"c) = Function(r) "V,1,MSN1,2026-01-01 08:00:00,100,1.5,200,2.0"
         For Each Acknowledged As Char In "LPXi"
             Replies(Acknowledged) = Function(r) "A"
         Next
@@ -84,6 +85,7 @@ End Class
 ''' </summary>
 Public Module Ui
     Private m_Form As FormMain
+    Private ReadOnly m_Pressed As New List(Of Form)
     Private ReadOnly m_Started As New ManualResetEvent(False)
     Public ReadOnly DataPath As String = Application.UserAppDataPath
 
@@ -132,6 +134,18 @@ Public Module Ui
         m_Form.BeginInvoke(A)
     End Sub
 
+    ''' <summary>Clicks a button of the window as a user would: its tab is brought to the front first.</summary>
+    Public Sub Click(ByVal B As Button)
+        Post(Sub()
+                 Dim Page As Control = B.Parent
+                 While Page IsNot Nothing AndAlso Not TypeOf Page Is TabPage
+                     Page = Page.Parent
+                 End While
+                 If Page IsNot Nothing Then CType(Page.Parent, TabControl).SelectedTab = CType(Page, TabPage)
+                 B.PerformClick()
+             End Sub)
+    End Sub
+
     Public Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Double = 15)
         Dim Deadline As Date = Date.Now.AddSeconds(Seconds)
         While Not [Get](Condition)
@@ -145,7 +159,7 @@ Public Module Ui
         Dim Found As Form = Nothing
         WaitFor(Function()
                     For Each f As Form In Application.OpenForms
-                        If f IsNot m_Form AndAlso f.Visible Then Found = f
+                        If f IsNot m_Form AndAlso f.Visible AndAlso Not m_Pressed.Contains(f) Then Found = f
                     Next
                     Return Found IsNot Nothing
                 End Function, Seconds)
@@ -155,7 +169,7 @@ Public Module Ui
     Private Function OpenDialogs() As String
         Dim Names As String = ""
         For Each f As Form In Application.OpenForms
-            If f IsNot m_Form Then Names &= "[" & f.Text & If(f.GetType().Name = "MessageBoxForm", ": " & Message(f), "") & "] "
+            If f IsNot m_Form Then Names &= "[" & f.Text & If(f.GetType().Name = "MessageBoxForm", ": " & Message(f), "")& "] "
         Next
         Return Names
     End Function
@@ -174,11 +188,11 @@ Public Module Ui
         Return Nothing
     End Function
 
-    ''' <summary>Presses the dialog's button that reads Text, waits for the dialog to close and returns what it showed.</summary>
+    ''' <summary>Presses the dialog's button that reads Text and returns what the dialog showed.</summary>
     Public Function Press(ByVal Box As Form, ByVal Text As String) As String
         Dim Shown As String = [Get](Function() If(Box.GetType().Name = "MessageBoxForm", Message(Box), Box.Text))
-        [Do](Sub() Find(Of Button)(Box, Text).PerformClick())
-        WaitFor(Function() Not Box.Visible)
+        m_Pressed.Add(Box)
+        Post(Sub() Find(Of Button)(Box, Text).PerformClick())
         Return Shown
     End Function
 
@@ -191,7 +205,7 @@ Public Module Ui
     Public Sub TypeAndPress(ByVal Typed As String, ByVal Text As String)
         Dim Box As Form = Dialog()
         [Do](Sub()
-                 Dim Field As Control = If(CType(Find(Of TextBox)(Box), Control), Find(Of ComboBox)(Box, Test:=Function(c) c.DropDownStyle = ComboBoxStyle.DropDown))
+                 Dim Field As Control = If(CType(Find(Of TextBoxBase)(Box), Control), Find(Of ComboBox)(Box, Test:=Function(c) c.DropDownStyle = ComboBoxStyle.DropDown))
                  Field.Text = Typed
              End Sub)
         Press(Box, Text)
