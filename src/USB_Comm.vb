@@ -2115,7 +2115,7 @@ Module USB_Comm
         End Select
         strData = strData & strValue & ","
 
-        strValue = String.Format("{0:F10}", CalibrationData.NegSlope2 * 1000.0R) & ","
+        strValue = String.Format("{0:F10}", CalibrationData.NegSlope2 * 1000.0R)
 
         Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
             Case "de", "fr", "cs", "it", "es", "nl"
@@ -2123,7 +2123,7 @@ Module USB_Comm
         End Select
         strData = strData & strValue & ","
 
-        strValue = String.Format("{0:F10}", CalibrationData.NegOffset2 * 1000.0R) & ","
+        strValue = String.Format("{0:F10}", CalibrationData.NegOffset2 * 1000.0R)
 
         Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
             Case "de", "fr", "cs", "it", "es", "nl"

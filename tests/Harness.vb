@@ -29,7 +29,7 @@ Public Class Meter
         Replies("C"c) = Function(r) "C,1.05"
         Replies("D"c) = Function(r) "E," & Counts & ",12.50,Nm"
         Replies("_"c) = Function(r) "_,3"
-        Replies("V"c) = Function(r) "V,1,MSN1,2026-01-01 08:00:00,100,1.5,200,2.0"
+        Replies("V"c) = Function(r) "V,1,MSN1,01/01/2026 08:00:00,100,1.5,200,2.0"
         For Each Acknowledged As Char In "LPXi"
             Replies(Acknowledged) = Function(r) "A"
         Next
@@ -85,7 +85,6 @@ End Class
 ''' </summary>
 Public Module Ui
     Private m_Form As FormMain
-    Private ReadOnly m_Pressed As New List(Of Form)
     Private ReadOnly m_Started As New ManualResetEvent(False)
     Public ReadOnly DataPath As String = Application.UserAppDataPath
 
@@ -159,7 +158,7 @@ Public Module Ui
         Dim Found As Form = Nothing
         WaitFor(Function()
                     For Each f As Form In Application.OpenForms
-                        If f IsNot m_Form AndAlso f.Visible AndAlso Not m_Pressed.Contains(f) Then Found = f
+                        If f IsNot m_Form AndAlso f.Visible Then Found = f
                     Next
                     Return Found IsNot Nothing
                 End Function, Seconds)
@@ -188,12 +187,24 @@ Public Module Ui
         Return Nothing
     End Function
 
-    ''' <summary>Presses the dialog's button that reads Text and returns what the dialog showed.</summary>
+    ''' <summary>
+    ''' Presses the dialog's button that reads Text and returns what the dialog showed. It returns once
+    ''' the dialog has closed, has stayed open after the click, or has opened another on top of it.
+    ''' </summary>
     Public Function Press(ByVal Box As Form, ByVal Text As String) As String
         Dim Shown As String = [Get](Function() If(Box.GetType().Name = "MessageBoxForm", Message(Box), Box.Text))
-        m_Pressed.Add(Box)
-        Post(Sub() Find(Of Button)(Box, Text).PerformClick())
+        Dim intOpen As Integer = [Get](AddressOf VisibleDialogs)
+        Dim Clicked As IAsyncResult = m_Form.BeginInvoke(New Action(Sub() Find(Of Button)(Box, Text).PerformClick()))
+        Dim Done As Date = Date.MaxValue
+        WaitFor(Function()
+                    If Clicked.IsCompleted AndAlso Done = Date.MaxValue Then Done = Date.Now
+                    Return Not Box.Visible OrElse VisibleDialogs() > intOpen OrElse Date.Now > Done.AddSeconds(0.5)
+                End Function)
         Return Shown
+    End Function
+
+    Private Function VisibleDialogs() As Integer
+        Return Application.OpenForms.Cast(Of Form)().Count(Function(f) f IsNot m_Form AndAlso f.Visible)
     End Function
 
     ''' <summary>Answers the next message box with the button that reads Text and returns its message.</summary>
