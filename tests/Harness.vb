@@ -85,6 +85,7 @@ End Class
 ''' </summary>
 Public Module Ui
     Private m_Form As FormMain
+    Private ReadOnly m_Answered As New List(Of Form)
     Private ReadOnly m_Started As New ManualResetEvent(False)
     Public ReadOnly DataPath As String = Application.UserAppDataPath
 
@@ -104,9 +105,22 @@ Public Module Ui
             End If
         End SyncLock
         Meter.Reset()
-        WaitFor(Function() USB_Comm.MeterOnline(0) AndAlso Not USB_Comm.WaitingForResponse())
+        ' A dialog that an earlier test left open is closed, as a user would before going on.
+        For Each Left As Form In [Get](AddressOf VisibleDialogs).AsEnumerable().Reverse()
+            Post(AddressOf Left.Close)
+        Next
+        WaitFor(Function() VisibleDialogs().Count = 0 AndAlso USB_Comm.MeterOnline(0) AndAlso Not USB_Comm.WaitingForResponse())
         Return m_Form
     End Function
+
+    ''' <summary>Closes the window, as File > Exit does, and ends its thread.</summary>
+    Public Sub Close()
+        If m_Form Is Nothing Then Return
+        m_Form.Invoke(New Action(Sub()
+                                     m_Form.Close()
+                                     Application.ExitThread()
+                                 End Sub))
+    End Sub
 
     Private Sub RunProgram()
         Dim App As TorqueMeterInterface_Program.My.MyApplication = TorqueMeterInterface_Program.My.MyProject.Application
@@ -157,9 +171,7 @@ Public Module Ui
     Public Function Dialog(Optional ByVal Seconds As Double = 15) As Form
         Dim Found As Form = Nothing
         WaitFor(Function()
-                    For Each f As Form In Application.OpenForms
-                        If f IsNot m_Form AndAlso f.Visible Then Found = f
-                    Next
+                    Found = VisibleDialogs().LastOrDefault()
                     Return Found IsNot Nothing
                 End Function, Seconds)
         Return Found
@@ -192,19 +204,22 @@ Public Module Ui
     ''' the dialog has closed, has stayed open after the click, or has opened another on top of it.
     ''' </summary>
     Public Function Press(ByVal Box As Form, ByVal Text As String) As String
-        Dim Shown As String = [Get](Function() If(Box.GetType().Name = "MessageBoxForm", Message(Box), Box.Text))
-        Dim intOpen As Integer = [Get](AddressOf VisibleDialogs)
+        Dim blnMessage As Boolean = Box.GetType().Name = "MessageBoxForm"
+        Dim Shown As String = [Get](Function() If(blnMessage, Message(Box), Box.Text))
+        Dim Before As List(Of Form) = [Get](AddressOf VisibleDialogs)
+        If blnMessage Then m_Answered.Add(Box)
         Dim Clicked As IAsyncResult = m_Form.BeginInvoke(New Action(Sub() Find(Of Button)(Box, Text).PerformClick()))
         Dim Done As Date = Date.MaxValue
         WaitFor(Function()
                     If Clicked.IsCompleted AndAlso Done = Date.MaxValue Then Done = Date.Now
-                    Return Not Box.Visible OrElse VisibleDialogs() > intOpen OrElse Date.Now > Done.AddSeconds(0.5)
+                    Return Not Box.Visible OrElse VisibleDialogs().Except(Before).Any() OrElse
+                           (Not blnMessage AndAlso Done <> Date.MaxValue AndAlso Date.Now > Done.AddSeconds(0.5))
                 End Function)
         Return Shown
     End Function
 
-    Private Function VisibleDialogs() As Integer
-        Return Application.OpenForms.Cast(Of Form)().Count(Function(f) f IsNot m_Form AndAlso f.Visible)
+    Private Function VisibleDialogs() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot m_Form AndAlso f.Visible AndAlso Not m_Answered.Contains(f)).ToList()
     End Function
 
     ''' <summary>Answers the next message box with the button that reads Text and returns its message.</summary>
@@ -232,3 +247,17 @@ Public Module Ui
         Return Meter.Requests(Command)
     End Function
 End Module
+
+''' <summary>All tests share the one program window, which is closed when they are done.</summary>
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramWindow)
+End Class
+
+Public Class ProgramWindow
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Close()
+    End Sub
+End Class

@@ -1,4 +1,5 @@
 ''' <summary>Jobs 14 and 15: the Data Logging tab.</summary>
+<Collection("Program")>
 Public Class LoggingTests
 
     ''' <summary>The sensor's calibration as the meter reports it: 0.01 Nm a count both ways, 100 Nm range, in N.m.</summary>

@@ -1,6 +1,7 @@
 Imports Mono.Data.Sqlite
 
 ''' <summary>Jobs 16 to 22: the Sensor Calibration tab.</summary>
+<Collection("Program")>
 Public Class SensorCalibrationTests
 
     Private Shared ReadOnly DatabaseFile As String = IO.Path.Combine(Ui.DataPath, "Calibration Results.mdb")

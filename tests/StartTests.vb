@@ -1,6 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>Jobs 1 to 5: start, live reading, meter configuration, settings, the File menu.</summary>
+<Collection("Program")>
 Public Class StartTests
 
     Private Shared Function CfgLines() As String()

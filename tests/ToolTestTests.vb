@@ -1,4 +1,5 @@
 ''' <summary>Jobs 6 to 13: the Tool Tests and Angle Tests tabs.</summary>
+<Collection("Program")>
 Public Class ToolTestTests
 
     Private Shared ReadOnly Versioned() As String = {
