@@ -86,6 +86,7 @@ End Class
 Public Module Ui
     Private m_Form As FormMain
     Private ReadOnly m_Answered As New List(Of Form)
+    Private m_UiThread As Thread
     Private ReadOnly m_Started As New ManualResetEvent(False)
     Public ReadOnly DataPath As String = Application.UserAppDataPath
 
@@ -98,9 +99,9 @@ Public Module Ui
                 Environment.SetEnvironmentVariable("METER_ADDRESS", "127.0.0.1:" & Meter.Port)
                 Environment.SetEnvironmentVariable("METER_DESCRIPTION", "Cytavex Torque Meter")
                 Environment.SetEnvironmentVariable("METER_SERIAL", "FT1234")
-                Dim UiThread As New Thread(AddressOf RunProgram) With {.IsBackground = True}
-                UiThread.SetApartmentState(ApartmentState.STA)
-                UiThread.Start()
+                m_UiThread = New Thread(AddressOf RunProgram) With {.IsBackground = True}
+                m_UiThread.SetApartmentState(ApartmentState.STA)
+                m_UiThread.Start()
                 m_Started.WaitOne()
             End If
         End SyncLock
@@ -120,6 +121,7 @@ Public Module Ui
                                      m_Form.Close()
                                      Application.ExitThread()
                                  End Sub))
+        m_UiThread.Join(5000)
     End Sub
 
     Private Sub RunProgram()
@@ -236,6 +238,12 @@ Public Module Ui
              End Sub)
         Press(Box, Text)
     End Sub
+
+    ''' <summary>The pages printed so far: the PDF printer's files.</summary>
+    Public Function Printed() As Integer
+        Dim strFolder As String = Environment.GetEnvironmentVariable("PDF_DIR")
+        Return If(IO.Directory.Exists(strFolder), IO.Directory.GetFiles(strFolder).Length, 0)
+    End Function
 
     ''' <summary>Waits until the meter has been sent N requests of this command.</summary>
     Public Function Sent(ByVal Command As Char, Optional ByVal N As Integer = 1) As List(Of String)

@@ -3,7 +3,7 @@
 Public Class MeterCalibrationTests
 
     <Fact>
-    Public Sub MeterCalibrationWritesItsDataAndEnablesItsOwnPrintButton()
+    Public Sub MeterCalibrationWritesItsDataAndPrintsWithItsOwnButton()
         Dim F As FormMain = Ui.Program()
         Calibration_Logic.dblStabilityTime = 0.3
         Ui.Do(Sub() F.EditStringMeterSerialNo.Text = "")
@@ -32,6 +32,9 @@ Public Class MeterCalibrationTests
                                                                                               Sheet.Cells(intRow, 4).Value, Sheet.Cells(intRow, 6).Value, Sheet.Cells(intRow, 7).Value}))
         Assert.True(Ui.Get(Function() F.btnPrintMeterCalResults.Enabled))
         Assert.Equal(blnSensorPrint, Ui.Get(Function() F.btnPrintResults.Enabled))
+        Dim intPrinted As Integer = Ui.Printed()
+        Ui.Click(F.btnPrintMeterCalResults)
+        Ui.WaitFor(Function() Ui.Printed() > intPrinted, 60)
     End Sub
 
     <Fact>

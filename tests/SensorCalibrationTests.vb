@@ -17,7 +17,7 @@ Public Class SensorCalibrationTests
     End Sub
 
     <Fact>
-    Public Sub CalibrationWritesTheMeterTheGridAndTheDatabase()
+    Public Sub CalibrationWritesTheMeterTheGridAndTheDatabaseAndPrints()
         Dim F As FormMain = Ui.Program()
         CreateDatabase()
         LoggingTests.SensorCalibrationReplies()
@@ -62,6 +62,10 @@ Public Class SensorCalibrationTests
             Assert.Equal({"Homer Simpson", "CAL-M", "CAL-S", "10", "N.m", "0.0005000000", "2000", "0.0005000000"}, Enumerable.Range(0, 8).Select(Function(i) CStr(Row(i))))
             Assert.False(Row.Read())
         End Using
+
+        Dim intPrinted As Integer = Ui.Printed()
+        Ui.Click(F.btnPrintResults)
+        Ui.WaitFor(Function() Ui.Printed() > intPrinted, 60)
     End Sub
 
     <Fact>
