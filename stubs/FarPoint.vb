@@ -392,30 +392,41 @@ Namespace Global.FarPoint.Win.Spread
                        .Replace("/ds", Date.Now.ToShortDateString()).Replace("/ts", Date.Now.ToShortTimeString())
         End Function
 
+        ''' <summary>Prints the header row and as many rows as fit, each column as wide as its widest text.</summary>
         Private Sub PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
             Dim Info As PrintInfo = ActiveSheet.PrintInfo
             Dim Area As Rectangle = e.MarginBounds
             Dim LineHeight As Integer = Font.Height + 6
-            Dim Scale As Single = Math.Min(1.0F, CSng(Area.Width) / Math.Max(1, Columns.GetColumnsWidth(DataGridViewElementStates.Visible)))
+            Dim Widths(ColumnCount - 1) As Single
+            For Row As Integer = -1 To RowCount - 1
+                For Column As Integer = 0 To ColumnCount - 1
+                    Widths(Column) = Math.Max(Widths(Column), e.Graphics.MeasureString(CellText(Row, Column), Font).Width + 8)
+                Next
+            Next
+            Dim Scale As Single = Math.Min(1.0F, Area.Width / Math.Max(1.0F, Widths.Sum()))
             Dim y As Integer = Area.Top
             m_intPrintPage += 1
             e.Graphics.DrawString(PrintText(Info.Header), Font, Brushes.Black, Area.Left, Area.Top - LineHeight * 2)
-            Dim Row As Integer = -1
+            Dim Line As Integer = -1
             Do
                 Dim x As Single = Area.Left
-                For Each Column As DataGridViewColumn In Columns
-                    Dim Box As New RectangleF(x, y, Column.Width * Scale, LineHeight)
-                    Dim Text As String = If(Row < 0, Column.HeaderText, CStr(If(Rows(Row).Cells(Column.Index).Value, "")))
-                    e.Graphics.DrawString(Text, Font, Brushes.Black, Box)
+                For Column As Integer = 0 To ColumnCount - 1
+                    Dim Box As New RectangleF(x, y, Widths(Column) * Scale, LineHeight)
+                    e.Graphics.DrawString(CellText(Line, Column), Font, Brushes.Black, Box.X + 2, Box.Y + 3)
                     If Info.ShowGrid Then e.Graphics.DrawRectangle(Pens.Gray, Box.X, Box.Y, Box.Width, Box.Height)
                     x += Box.Width
                 Next
                 y += LineHeight
-                Row = If(Row < 0, m_intPrintRow, Row + 1)
-            Loop While Row < RowCount AndAlso y + LineHeight <= Area.Bottom
-            m_intPrintRow = Row
+                Line = If(Line < 0, m_intPrintRow, Line + 1)
+            Loop While Line < RowCount AndAlso y + LineHeight <= Area.Bottom
+            m_intPrintRow = Line
             e.Graphics.DrawString(PrintText(Info.Footer), Font, Brushes.Black, Area.Left, Area.Bottom + LineHeight)
             e.HasMorePages = m_intPrintRow < RowCount
         End Sub
+
+        ''' <summary>A cell's text; row -1 is the header row.</summary>
+        Private Function CellText(ByVal Row As Integer, ByVal Column As Integer) As String
+            Return If(Row < 0, Columns(Column).HeaderText, CStr(If(Rows(Row).Cells(Column).Value, "")))
+        End Function
     End Class
 End Namespace

@@ -86,6 +86,7 @@ End Class
 Public Module Ui
     Private m_Form As FormMain
     Private ReadOnly m_Answered As New List(Of Form)
+    Private ReadOnly m_Seen As New HashSet(Of Form)
     Private m_UiThread As Thread
     Private ReadOnly m_Started As New ManualResetEvent(False)
     Public ReadOnly DataPath As String = Application.UserAppDataPath
@@ -117,7 +118,11 @@ Public Module Ui
     ''' <summary>Closes the window, as File > Exit does, and ends its thread.</summary>
     Public Sub Close()
         If m_Form Is Nothing Then Return
+        ' The dialogs that the program left to the collector are disposed here, while drawing still works.
         m_Form.Invoke(New Action(Sub()
+                                     For Each Seen As Form In m_Seen
+                                         Seen.Dispose()
+                                     Next
                                      m_Form.Close()
                                      Application.ExitThread()
                                  End Sub))
@@ -221,12 +226,18 @@ Public Module Ui
     End Function
 
     Private Function VisibleDialogs() As List(Of Form)
+        m_Seen.UnionWith(Application.OpenForms.Cast(Of Form)())
         Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot m_Form AndAlso f.Visible AndAlso Not m_Answered.Contains(f)).ToList()
     End Function
 
     ''' <summary>Answers the next message box with the button that reads Text and returns its message.</summary>
     Public Function Answer(Optional ByVal Text As String = "OK") As String
-        Return Press(Dialog(), Text)
+        Dim Box As Form = Nothing
+        WaitFor(Function()
+                    Box = VisibleDialogs().LastOrDefault()
+                    Return Box IsNot Nothing AndAlso Box.GetType().Name = "MessageBoxForm"
+                End Function)
+        Return Press(Box, Text)
     End Function
 
     ''' <summary>Types into the dialog's first text field (a password, a file name) and presses Text.</summary>
