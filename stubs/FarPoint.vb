@@ -392,7 +392,7 @@ Namespace Global.FarPoint.Win.Spread
                        .Replace("/ds", Date.Now.ToShortDateString()).Replace("/ts", Date.Now.ToShortTimeString())
         End Function
 
-        ''' <summary>Prints the header row and as many rows as fit, each column as wide as its widest text.</summary>
+        ''' <summary>Prints the header row and as many rows as fit, each column as wide as its widest text, all scaled to the page's width.</summary>
         Private Sub PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
             Dim Info As PrintInfo = ActiveSheet.PrintInfo
             Dim Area As Rectangle = e.MarginBounds
@@ -404,6 +404,7 @@ Namespace Global.FarPoint.Win.Spread
                 Next
             Next
             Dim Scale As Single = Math.Min(1.0F, Area.Width / Math.Max(1.0F, Widths.Sum()))
+            Dim PrintFont As New Font(Font.FontFamily, Font.Size * Scale)
             Dim y As Integer = Area.Top
             m_intPrintPage += 1
             e.Graphics.DrawString(PrintText(Info.Header), Font, Brushes.Black, Area.Left, Area.Top - LineHeight * 2)
@@ -412,8 +413,7 @@ Namespace Global.FarPoint.Win.Spread
                 Dim x As Single = Area.Left
                 For Column As Integer = 0 To ColumnCount - 1
                     Dim Box As New RectangleF(x, y, Widths(Column) * Scale, LineHeight)
-                    e.Graphics.DrawString(CellText(Line, Column), Font, Brushes.Black, Box.X + 2, Box.Y + 3)
-                    If Info.ShowGrid Then e.Graphics.DrawRectangle(Pens.Gray, Box.X, Box.Y, Box.Width, Box.Height)
+                    e.Graphics.DrawString(CellText(Line, Column), PrintFont, Brushes.Black, Box.X + 2, Box.Y + 3)
                     x += Box.Width
                 Next
                 y += LineHeight
