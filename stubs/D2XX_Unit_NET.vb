@@ -9,7 +9,6 @@ Module D2XX_Unit_NET
 
     Public Const FT_OK As Integer = 0
     Public Const FT_INVALID_HANDLE As Integer = 1
-    Public Const FT_DEVICE_NOT_FOUND As Integer = 2
     Public Const FT_DEVICE_NOT_OPENED As Integer = 3
     Public Const FT_IO_ERROR As Integer = 4
 

@@ -420,6 +420,7 @@ Namespace Global.FarPoint.Win.Spread
                 Line = If(Line < 0, m_intPrintRow, Line + 1)
             Loop While Line < RowCount AndAlso y + LineHeight <= Area.Bottom
             m_intPrintRow = Line
+            PrintFont.Dispose()
             e.Graphics.DrawString(PrintText(Info.Footer), Font, Brushes.Black, Area.Left, Area.Bottom + LineHeight)
             e.HasMorePages = m_intPrintRow < RowCount
         End Sub

@@ -186,11 +186,6 @@ Namespace Global.Iocomp.Classes
             If Plot IsNot Nothing Then Plot.Invalidate()
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Points.Count
-            End Get
-        End Property
     End Class
 
     Public Class PlotDataCursorXY

@@ -20,7 +20,7 @@ Public Class LoggingTests
         For i As Integer = 1 To 8
             Meter.Send(vbLf & "01F40000" & vbCr)
         Next
-        Ui.WaitFor(Function() F.Plot1.Channels(0).Count = 3)
+        Ui.WaitFor(Function() F.Plot1.Channels(0).Points.Count = 3)
         Assert.Equal("Nm", Ui.Get(Function() F.Plot1.Channels(0).TitleText))
         Ui.Click(F.btnStartDataLogging)
         Ui.WaitFor(Function() F.btnStartDataLogging.Text = "Start")
