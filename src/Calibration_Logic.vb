@@ -1007,6 +1007,8 @@ Module Calibration_Logic
         FormMain.m_Database.NegSlope2 = CalibrationData.NegSlope2
         FormMain.m_Database.NegOffset2 = CalibrationData.NegOffset2
         FormMain.m_Database.NegBreakpoint = CalibrationData.NegBreakpoint
+        FormMain.m_Database.PosDeadband = CalibrationData.PosDeadbandCounts
+        FormMain.m_Database.NegDeadband = CalibrationData.NegDeadbandCounts
         FormMain.m_Database.AddResultsRecord()
 
     End Sub

@@ -57,9 +57,9 @@ Public Class SensorCalibrationTests
 
         Using Db As New SqliteConnection("Data Source=" & DatabaseFile)
             Db.Open()
-            Dim Row As SqliteDataReader = New SqliteCommand("SELECT OperatorID, SensorModel, SerialNo, Range, Units, PosSlope1, PosBreakpoint, NegSlope1 FROM CalibrationData", Db).ExecuteReader()
+            Dim Row As SqliteDataReader = New SqliteCommand("SELECT OperatorID, SensorModel, SerialNo, Range, Units, PosSlope1, PosBreakpoint, NegSlope1, PosDeadband, NegDeadband FROM CalibrationData", Db).ExecuteReader()
             Assert.True(Row.Read())
-            Assert.Equal({"Homer Simpson", "CAL-M", "CAL-S", "10", "N.m", "0.0005000000", "2000", "0.0005000000"}, Enumerable.Range(0, 8).Select(Function(i) CStr(Row(i))))
+            Assert.Equal({"Homer Simpson", "CAL-M", "CAL-S", "10", "N.m", "0.0005000000", "2000", "0.0005000000", "400", "-400"}, Enumerable.Range(0, 10).Select(Function(i) CStr(Row(i))))
             Assert.False(Row.Read())
         End Using
 
