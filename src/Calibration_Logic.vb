@@ -680,8 +680,8 @@ Module Calibration_Logic
     ' Calculate the %age change between an old and a new value.
     Public Function PercentageChange(ByVal OldValue As Integer, ByVal NewValue As Integer) As Double
 
-        ' The change is taken relative to the old value, e.g. 2000 to 2100 gives 5.0.
-        PercentageChange = (Math.Abs(NewValue - OldValue) / OldValue) * 100
+        ' The change is taken relative to the size of the old value, e.g. 2000 to 2100 or -2000 to -2100 gives 5.0.
+        PercentageChange = (Math.Abs(NewValue - OldValue) / Math.Abs(OldValue)) * 100
 
     End Function
 

@@ -71,6 +71,10 @@ Public Class RuleTests
         Assert.True(Calibration_Logic.StableReadingPercentage(1060))
         Assert.False(Calibration_Logic.StableReadingPercentage(2000))
         Assert.False(Calibration_Logic.blnStableReading)
+        ' Counter-clockwise counts are negative: the change is measured against the old value's size.
+        Calibration_Logic.intLastReading = -1150
+        Assert.False(Calibration_Logic.StableReadingPercentage(-1700))
+        Assert.False(Calibration_Logic.blnStableReading)
 
         Dim Counts As MethodInfo = Hidden(GetType(Meter_Calibration), "StableReadingCounts")
         Meter_Calibration.intAcceptableCountsChange = 50
