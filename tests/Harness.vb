@@ -208,7 +208,8 @@ Public Module Ui
 
     ''' <summary>
     ''' Presses the dialog's button that reads Text and returns what the dialog showed. It returns once
-    ''' the dialog has closed, has stayed open after the click, or has opened another on top of it.
+    ''' the dialog has closed, has stayed open after the click, or has opened another on top of it. A
+    ''' message box has closed once its window is destroyed, which is when the program returns from it.
     ''' </summary>
     Public Function Press(ByVal Box As Form, ByVal Text As String) As String
         Dim blnMessage As Boolean = Box.GetType().Name = "MessageBoxForm"
