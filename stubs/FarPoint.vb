@@ -294,8 +294,13 @@ Namespace Global.FarPoint.Win.Spread
             Next
         End Sub
 
+        ''' <summary>The width of the column's widest text, its header's or a cell's as the grid shows it, in the grid's font.</summary>
         Public Function GetPreferredColumnWidth(ByVal Column As Integer) As Single
-            Return Grid.Columns(Column).GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, True)
+            Dim Width As Integer = TextRenderer.MeasureText(Grid.Columns(Column).HeaderText, Grid.Font).Width
+            For Each Row As DataGridViewRow In Grid.Rows
+                Width = Math.Max(Width, TextRenderer.MeasureText(CStr(Row.Cells(Column).FormattedValue), Grid.Font).Width)
+            Next
+            Return Width
         End Function
 
         Public Sub SetColumnWidth(ByVal Column As Integer, ByVal Width As Single)
@@ -395,7 +400,10 @@ Namespace Global.FarPoint.Win.Spread
         ''' <summary>Prints the header row and as many rows as fit, each column as wide as its widest text, all scaled to the page's width.</summary>
         Private Sub PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
             Dim Info As PrintInfo = ActiveSheet.PrintInfo
-            Dim Area As Rectangle = e.MarginBounds
+            ' Mono's printing draws text in points whatever the page unit, so the page is laid out in
+            ' points; the margins come in hundredths of an inch.
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            Dim Area As New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
             Dim LineHeight As Integer = Font.Height + 6
             Dim Widths(ColumnCount - 1) As Single
             For Row As Integer = -1 To RowCount - 1
@@ -405,7 +413,7 @@ Namespace Global.FarPoint.Win.Spread
             Next
             Dim Scale As Single = Math.Min(1.0F, Area.Width / Math.Max(1.0F, Widths.Sum()))
             Dim PrintFont As New Font(Font.FontFamily, Font.Size * Scale)
-            Dim y As Integer = Area.Top
+            Dim y As Single = Area.Top
             m_intPrintPage += 1
             e.Graphics.DrawString(PrintText(Info.Header), Font, Brushes.Black, Area.Left, Area.Top - LineHeight * 2)
             Dim Line As Integer = -1

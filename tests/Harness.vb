@@ -220,7 +220,7 @@ Public Module Ui
         Dim Done As Date = Date.MaxValue
         WaitFor(Function()
                     If Clicked.IsCompleted AndAlso Done = Date.MaxValue Then Done = Date.Now
-                    Return Not Box.Visible OrElse VisibleDialogs().Except(Before).Any() OrElse
+                    Return If(blnMessage, Not Box.IsHandleCreated, Not Box.Visible) OrElse VisibleDialogs().Except(Before).Any() OrElse
                            (Not blnMessage AndAlso Done <> Date.MaxValue AndAlso Date.Now > Done.AddSeconds(0.5))
                 End Function)
         Return Shown
@@ -252,9 +252,32 @@ Public Module Ui
     End Sub
 
     ''' <summary>The pages printed so far: the PDF printer's files.</summary>
-    Public Function Printed() As Integer
+    Public Function Printed() As String()
         Dim strFolder As String = Environment.GetEnvironmentVariable("PDF_DIR")
-        Return If(IO.Directory.Exists(strFolder), IO.Directory.GetFiles(strFolder).Length, 0)
+        Return If(IO.Directory.Exists(strFolder), IO.Directory.GetFiles(strFolder), New String() {})
+    End Function
+
+    ''' <summary>Waits for a whole PDF that the printer writes beside the files Before, and returns its text as pdftotext lays it out.</summary>
+    Public Function PrintedText(ByVal Before() As String) As String
+        Dim Deadline As Date = Date.Now.AddSeconds(60)
+        Do
+            For Each strFile As String In Printed().Except(Before)
+                If Not IO.File.ReadAllText(strFile).TrimEnd().EndsWith("%%EOF") Then Continue For
+                Dim Info As New ProcessStartInfo("pdftotext", "-layout """ & strFile & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                Using Pdf As Process = Process.Start(Info)
+                    Return Pdf.StandardOutput.ReadToEnd()
+                End Using
+            Next
+            If Date.Now > Deadline Then Throw New TimeoutException("nothing printed")
+            Thread.Sleep(200)
+        Loop
+    End Function
+
+    ''' <summary>Whether each column of the grid is as wide as its header's text and each of its cells' as shown, in the grid's font.</summary>
+    Public Function ColumnsFit(ByVal Grid As DataGridView) As Boolean
+        Return Grid.Columns.Cast(Of DataGridViewColumn)().All(
+            Function(c) Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(c.Index).FormattedValue)).Concat({c.HeaderText}) _
+                            .All(Function(t) c.Width >= TextRenderer.MeasureText(t, Grid.Font).Width))
     End Function
 
     ''' <summary>Waits until the meter has been sent N requests of this command.</summary>

@@ -32,9 +32,10 @@ Public Class MeterCalibrationTests
                                                                                               Sheet.Cells(intRow, 4).Value, Sheet.Cells(intRow, 6).Value, Sheet.Cells(intRow, 7).Value}))
         Assert.True(Ui.Get(Function() F.btnPrintMeterCalResults.Enabled))
         Assert.Equal(blnSensorPrint, Ui.Get(Function() F.btnPrintResults.Enabled))
-        Dim intPrinted As Integer = Ui.Printed()
+        Assert.True(Ui.Get(Function() Ui.ColumnsFit(F.FpSpread2)))
+        Dim Before() As String = Ui.Printed()
         Ui.Click(F.btnPrintMeterCalResults)
-        Ui.WaitFor(Function() Ui.Printed() > intPrinted, 60)
+        Assert.Contains("Brushless Gain", Ui.PrintedText(Before))
     End Sub
 
     <Fact>

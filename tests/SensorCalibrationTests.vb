@@ -63,9 +63,10 @@ Public Class SensorCalibrationTests
             Assert.False(Row.Read())
         End Using
 
-        Dim intPrinted As Integer = Ui.Printed()
+        Assert.True(Ui.Get(Function() Ui.ColumnsFit(F.FpSpread1)))
+        Dim Before() As String = Ui.Printed()
         Ui.Click(F.btnPrintResults)
-        Ui.WaitFor(Function() Ui.Printed() > intPrinted, 60)
+        Assert.Contains("Zero Point", Ui.PrintedText(Before))
     End Sub
 
     <Fact>
