@@ -109,11 +109,16 @@ Module Calibration_Logic
 
     Private Const MAX_CAL_READINGS As Integer = 6
 
-    Public Const SYSTEM_PASSWORD As String = "eingang"
-    Public Const MUX_CAL_PASSWORD As String = "allow this"
-    Public Const CAL_UPDATE_PASSWORD As String = "datum"
-    Public Const CORRECTION_FACTOR_PASSWORD As String = "kali"
-    Public Const METER_CALIBRATION_PASSWORD As String = "calmeter"
+    ''' <summary>
+    ''' The passwords are kept as their PBKDF2 hashes (HMAC-SHA1 over PASSWORD_SALT, 10000 rounds,
+    ''' 20 bytes in Base64), which FormPassword compares with the hash of the typed text.
+    ''' </summary>
+    Public Const PASSWORD_SALT As String = "TorqueMeterCal"
+    Public Const SYSTEM_PASSWORD As String = "/dY+RhjzNWbf5p2ypue5prIAD4I="
+    Public Const MUX_CAL_PASSWORD As String = "VIOuw0SBArU9jwsDjkQyfFUSSWc="
+    Public Const CAL_UPDATE_PASSWORD As String = "VBzzqfhWs7oPLmuvLvVZ6t5ik7U="
+    Public Const CORRECTION_FACTOR_PASSWORD As String = "w1VqUnI3g+pAXPqwRTsE7c7LTXQ="
+    Public Const METER_CALIBRATION_PASSWORD As String = "Ski/cmPzOQyjqTpqpGuA6uY1xu8="
 
     Public Const BRIDGE_TRANSDUCER_TYPE As Integer = 0
     Public Const BRUSHLESS_TRANSDUCER_TYPE As Integer = 1
@@ -300,8 +305,12 @@ Module Calibration_Logic
                                                   FormMain.cbUnits.SelectedIndex, CInt(IIf(FormMain.rbTorqueSensor.Checked,
                                                 TORQUE_SENSOR, FORCE_SENSOR))))
             ' Range has to be set first, because the deadband calculation inside
-            ' CalcCalibrationValues reads CalibrationData.Range.
-            CalcCalibrationValues()
+            ' CalcCalibrationValues reads CalibrationData.Range. Values that cannot be computed, such
+            ' as from two equal readings, stop the calibration before anything is stored or sent.
+            If Not CalcCalibrationValues() Then
+                ResetCalibration(True)
+                Exit Sub
+            End If
             CalibrationData.TimeStamp = GetUSTimeStamp()
             CalibrationData.SensorModel = FormMain.EditStringSensorModel.Value.AsString
             CalibrationData.SerialNo = FormMain.EditStringSensorSerialNo.Value.AsString
@@ -389,6 +398,7 @@ Module Calibration_Logic
                             End If
                         End If
                     End If
+                    frmPassword.Dispose()
                 ' In this state NewADCounts is a reply status rather than a reading, and 0 means
                 ' the meter calibration data could not be read.
                 Case CALIBRATION_STATES.WAITING_FOR_METER_CALIBRATION
@@ -738,8 +748,8 @@ Module Calibration_Logic
 
     End Sub
 
-    ' Calculate the Calibration values from the data stored in ADReadings + Breakpoint
-    Private Sub CalcCalibrationValues()
+    ' Calculate the Calibration values from the data stored in ADReadings + Breakpoint; False when they cannot be computed
+    Private Function CalcCalibrationValues() As Boolean
 
         Dim i As Integer
         Dim dblOffset As Double
@@ -887,13 +897,14 @@ Module Calibration_Logic
             Dim sngPosAtZero As Single = CInt(CSng((sngTorqueForce - CalibrationData.PosOffset1) / CalibrationData.PosSlope1))
             Dim sngNegAtZero As Single = CInt(CSng((sngTorqueForce - CalibrationData.NegOffset1) / CalibrationData.NegSlope1))
             CalibrationData.ZeroPoint = CInt((sngPosAtZero + sngNegAtZero) / 2.0)
+            Return True
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Calibration Error")
-
+            Return False
         End Try
 
-    End Sub
+    End Function
 
     ' Convert a value in the specified units to Nm
     Public Function CvtToNm(ByVal Value As Double, ByVal UnitsIndex As Integer, ByVal intSensorType As Integer) As Double

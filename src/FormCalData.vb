@@ -90,7 +90,7 @@ Public Class FormCalData
 
         Dim FormKeyPad As FormPassword
         Dim PassWord As String
-        PassWord = "datum"
+        PassWord = CAL_UPDATE_PASSWORD
 
         FormKeyPad = New FormPassword(PassWord)
         FormKeyPad.ShowDialog()
@@ -104,6 +104,7 @@ Public Class FormCalData
             DisplayStringTimeStamp.Value.AsString = ConvertTimeStamp(CalibrationData.TimeStamp)
             SendUpdateCalDate(CalibrationData.TimeStamp)
         End If
+        FormKeyPad.Dispose()
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick

@@ -23,7 +23,7 @@ Partial Public Class FormMain
         Me.Text = "Cytavex Torque Meter Interface Program"
         ' temporary fix due to ini file being merged into the program files
         m_blnGarbemexVersion = False
-        ' ReadCfg returns False only when the file does not exist. The defaults below are then
+        ' ReadCfg returns False when the file does not exist or cannot be read. The defaults below are then
         ' written out, so later starts read them back.
         If (ReadCfg(CFG_FILENAME) = False) Then
             EditStringOperatorID.Text = "Homer Simpson"
@@ -295,7 +295,7 @@ Partial Public Class FormMain
         Dim intTemp As Integer
         Dim strLine As String
         Dim strArray() As String
-        Dim objStreamReader As System.IO.StreamReader
+        Dim objStreamReader As System.IO.StreamReader = Nothing
 
         ' The file name is appended with no separator, so it must carry its own leading backslash.
         If Not System.IO.File.Exists(Application.UserAppDataPath + strFileName) Then
@@ -305,52 +305,58 @@ Partial Public Class FormMain
         ' Each line holds a value, a tab, ";" and a label, as WriteCfg writes them. Lines are read
         ' by position, so their order must match WriteCfg. Split uses the whole tab+";" string as
         ' one delimiter, e.g. "50" + vbTab + ";Plot Averaging" gives "50" in element 0.
-        objStreamReader = System.IO.File.OpenText(Application.UserAppDataPath + strFileName)
-        strLine = objStreamReader.ReadLine 'Operator ID
-        strArray = Split(strLine, vbTab + ";")
-        ' An operator ID that itself contains a tab followed by ";" is cut at that point.
-        EditStringOperatorID.Value.AsString = strArray(0)
-        strLine = objStreamReader.ReadLine 'Calibration type
-        strArray = Split(strLine, vbTab + ";")
-        ' 0 selects 2-point. Any other number selects 3-point.
-        intTemp = Short.Parse(strArray(0))
-        If intTemp = 0 Then
-            rb2PointCalibration.Checked = True
-            rb3PointCalibration.Checked = False
-        Else
-            rb2PointCalibration.Checked = False
-            rb3PointCalibration.Checked = True
-        End If
-        strLine = objStreamReader.ReadLine 'acceptable percentage change in tranducer value
-        strArray = Split(strLine, vbTab + ";")
-        ' Parse and ToString both use the current culture, so the file reads back only under the
-        ' culture it was written in. For example, 10.5 is written as "10,5" under a comma-decimal
-        ' culture.
-        dblAcceptablePercentageChange = Double.Parse(strArray(0))
-        strLine = objStreamReader.ReadLine 'stability time
-        strArray = Split(strLine, vbTab + ";")
-        dblStabilityTime = Double.Parse(strArray(0))
-        strLine = objStreamReader.ReadLine 'acceptable percentage change in meter counts value
-        strArray = Split(strLine, vbTab + ";")
-        ' A short file or an empty or non-numeric value makes Parse throw instead of returning
-        ' False.
-        intAcceptableCountsChange = Integer.Parse(strArray(0))
-        strLine = objStreamReader.ReadLine 'Plot Averaging
-        strArray = Split(strLine, vbTab + ";")
-        ModeComboBoxPlotAvg.Value.AsInteger = Integer.Parse(strArray(0))
-        strLine = objStreamReader.ReadLine 'Cytavex Torque Meter Interface directory for Tool Tests
-        strArray = Split(strLine, vbTab + ";")
-        m_strToolTestsDirectory = strArray(0)
-        strLine = objStreamReader.ReadLine 'Tool Tests Results folder
-        strArray = Split(strLine, vbTab + ";")
-        m_strToolTestsResultsDirectory = strArray(0)
-        strLine = objStreamReader.ReadLine 'Comments requires/not
-        strArray = Split(strLine, vbTab + ";")
-        ' The match is case-sensitive against Boolean.ToString output. Any other text leaves the
-        ' box unchecked.
-        chkResultsComments.Checked = IIf("True" = strArray(0), True, False)
-        objStreamReader.Close()
-        Return True
+        Try
+            objStreamReader = System.IO.File.OpenText(Application.UserAppDataPath + strFileName)
+            strLine = objStreamReader.ReadLine 'Operator ID
+            strArray = Split(strLine, vbTab + ";")
+            ' An operator ID that itself contains a tab followed by ";" is cut at that point.
+            EditStringOperatorID.Value.AsString = strArray(0)
+            strLine = objStreamReader.ReadLine 'Calibration type
+            strArray = Split(strLine, vbTab + ";")
+            ' 0 selects 2-point. Any other number selects 3-point.
+            intTemp = Short.Parse(strArray(0))
+            If intTemp = 0 Then
+                rb2PointCalibration.Checked = True
+                rb3PointCalibration.Checked = False
+            Else
+                rb2PointCalibration.Checked = False
+                rb3PointCalibration.Checked = True
+            End If
+            strLine = objStreamReader.ReadLine 'acceptable percentage change in tranducer value
+            strArray = Split(strLine, vbTab + ";")
+            ' Parse and ToString both use the current culture, so the file reads back only under the
+            ' culture it was written in. For example, 10.5 is written as "10,5" under a comma-decimal
+            ' culture.
+            dblAcceptablePercentageChange = Double.Parse(strArray(0))
+            strLine = objStreamReader.ReadLine 'stability time
+            strArray = Split(strLine, vbTab + ";")
+            dblStabilityTime = Double.Parse(strArray(0))
+            strLine = objStreamReader.ReadLine 'acceptable percentage change in meter counts value
+            strArray = Split(strLine, vbTab + ";")
+            ' A short file or an empty or non-numeric value makes Parse throw, and the Catch below
+            ' returns False.
+            intAcceptableCountsChange = Integer.Parse(strArray(0))
+            strLine = objStreamReader.ReadLine 'Plot Averaging
+            strArray = Split(strLine, vbTab + ";")
+            ModeComboBoxPlotAvg.Value.AsInteger = Integer.Parse(strArray(0))
+            strLine = objStreamReader.ReadLine 'Cytavex Torque Meter Interface directory for Tool Tests
+            strArray = Split(strLine, vbTab + ";")
+            m_strToolTestsDirectory = strArray(0)
+            strLine = objStreamReader.ReadLine 'Tool Tests Results folder
+            strArray = Split(strLine, vbTab + ";")
+            m_strToolTestsResultsDirectory = strArray(0)
+            strLine = objStreamReader.ReadLine 'Comments requires/not
+            strArray = Split(strLine, vbTab + ";")
+            ' The match is case-sensitive against Boolean.ToString output. Any other text leaves the
+            ' box unchecked.
+            chkResultsComments.Checked = IIf("True" = strArray(0), True, False)
+            objStreamReader.Close()
+            Return True
+        Catch ex As Exception
+            ' A short or damaged file is read as a missing one, so the defaults are used and written out.
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
+            Return False
+        End Try
     End Function
 
     ''' <summary>

@@ -20,6 +20,7 @@ Partial Public Class FormMain
         Dim strLine As String, strFileVersion As String
         Dim strLineSplit() As String
         Dim val As Short
+        Dim SR As StreamReader = Nothing
 
         Try
             '  Does file exist?
@@ -30,7 +31,7 @@ Partial Public Class FormMain
             End If
             ' The lines must be read in exactly the order WriteToolTestFile writes them,
             ' because each field is found only by its position in the file.
-            Dim SR As StreamReader = File.OpenText(strFileName)
+            SR = File.OpenText(strFileName)
 
             '  Read first line
             strLine = SR.ReadLine
@@ -111,19 +112,19 @@ Partial Public Class FormMain
 
             strLine = SR.ReadLine
             strLineSplit = Split(strLine, vbTab & ";")
-            ' For these cultures the file's "." is turned into "," before Double.Parse, which
+            ' For decimal-comma cultures the file's "." is turned into "," before Double.Parse, which
             ' uses the current culture. For example, "12.5" becomes "12,5" and parses as 12.5.
             ' Other cultures parse the text unchanged.
-            Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strLineSplit(0) = strLineSplit(0).Replace(".", ",")
             End Select
             EditDoubleLowTolerance.Value.AsDouble = Double.Parse(strLineSplit(0))
 
             strLine = SR.ReadLine
             strLineSplit = Split(strLine, vbTab & ";")
-            Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strLineSplit(0) = strLineSplit(0).Replace(".", ",")
             End Select
             EditDoubleHighTolerance.Value.AsDouble = Double.Parse(strLineSplit(0))
@@ -152,16 +153,16 @@ Partial Public Class FormMain
 
             strLine = SR.ReadLine
             strLineSplit = Split(strLine, vbTab & ";")
-            Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strLineSplit(0) = strLineSplit(0).Replace(".", ",")
             End Select
             EditDoubleTA_AngleThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
 
             strLine = SR.ReadLine
             strLineSplit = Split(strLine, vbTab & ";")
-            Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strLineSplit(0) = strLineSplit(0).Replace(".", ",")
             End Select
             EditDoubleTA_TorqueThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
@@ -172,8 +173,8 @@ Partial Public Class FormMain
 
             strLine = SR.ReadLine
             strLineSplit = Split(strLine, vbTab & ";")
-            Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strLineSplit(0) = strLineSplit(0).Replace(".", ",")
             End Select
             EditDoubleAngleSetupAngleThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
@@ -200,7 +201,7 @@ Partial Public Class FormMain
                     If strLine.Length > 1 Then rtbToolTestComments.Text += strLine + vbNewLine
                 Loop
             Else
-                If Not (strFileVersion < " 2504") Then
+                If Not (Conversion.Val(strFileVersion) < 2504) Then
                     rtbToolTestComments.Clear()
 
                     '  Read remaining comments
@@ -217,40 +218,40 @@ Partial Public Class FormMain
                     ' The five audit thresholds follow the marker in this fixed order.
                     strLine = SR.ReadLine
                     strLineSplit = Split(strLine, vbTab & ";")
-                    Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                        Case "de", "fr", "cs", "it", "es", "nl"
+                    Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                        Case ","
                             strLineSplit(0) = strLineSplit(0).Replace(".", ",")
                     End Select
                     EditDoubleBoltAuditInitialThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
 
                     strLine = SR.ReadLine
                     strLineSplit = Split(strLine, vbTab & ";")
-                    Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                        Case "de", "fr", "cs", "it", "es", "nl"
+                    Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                        Case ","
                             strLineSplit(0) = strLineSplit(0).Replace(".", ",")
                     End Select
                     EditDoubleBoltAuditFinalThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
 
                     strLine = SR.ReadLine
                     strLineSplit = Split(strLine, vbTab & ";")
-                    Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                        Case "de", "fr", "cs", "it", "es", "nl"
+                    Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                        Case ","
                             strLineSplit(0) = strLineSplit(0).Replace(".", ",")
                     End Select
                     EditDoubleSpindleAuditInitialTorqueThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
 
                     strLine = SR.ReadLine
                     strLineSplit = Split(strLine, vbTab & ";")
-                    Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                        Case "de", "fr", "cs", "it", "es", "nl"
+                    Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                        Case ","
                             strLineSplit(0) = strLineSplit(0).Replace(".", ",")
                     End Select
                     EditDoubleSpindleAuditLowAngleThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
 
                     strLine = SR.ReadLine
                     strLineSplit = Split(strLine, vbTab & ";")
-                    Select Case System.Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                        Case "de", "fr", "cs", "it", "es", "nl"
+                    Select Case System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                        Case ","
                             strLineSplit(0) = strLineSplit(0).Replace(".", ",")
                     End Select
                     EditDoubleSpindleAuditHighAngleThreshold.Value.AsDouble = Double.Parse(strLineSplit(0))
@@ -270,6 +271,7 @@ Partial Public Class FormMain
             Return True
 
         Catch ex As Exception
+            If SR IsNot Nothing Then SR.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Read Tool Test")
             Return False
         End Try
@@ -302,7 +304,7 @@ Partial Public Class FormMain
 
             SW.WriteLine(cbFilter.SelectedIndex.ToString + vbTab & ";" & "Filter Index")
             ' The tolerance values are written as the control's text. The reader only changes
-            ' "." to "," for a fixed list of cultures before parsing.
+            ' "." to "," for decimal-comma cultures before parsing.
             SW.WriteLine(EditDoubleLowTolerance.Value.AsString + vbTab & ";" & "Low Tolerance")
             SW.WriteLine(EditDoubleHighTolerance.Value.AsString + vbTab & ";" & "High Tolerance")
             SW.WriteLine(cbAutoClearMode.SelectedIndex.ToString + vbTab & ";" & "Auto-clear Mode Index")

@@ -159,12 +159,13 @@ Partial Public Class FormMain
             blnResult = True
         Else
             Dim ObjFormPassword As FormPassword
-            ObjFormPassword = New FormPassword("allow this")
+            ObjFormPassword = New FormPassword(MUX_CAL_PASSWORD)
             ObjFormPassword.ShowDialog()
             If ObjFormPassword.DialogResult = DialogResult.OK Then
                 blnResult = True
                 m_blnMuxProgrammingEnabled = True
             End If
+            ObjFormPassword.Dispose()
         End If
 
         If True = blnResult Then
@@ -327,9 +328,10 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub btnUpdateCalInterval_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateCalInterval.Click
         Dim ObjFormPassword As FormPassword
-        ObjFormPassword = New FormPassword("eingang")
+        ObjFormPassword = New FormPassword(SYSTEM_PASSWORD)
         ObjFormPassword.ShowDialog()
         If ObjFormPassword.DialogResult = DialogResult.OK Then UpdateSensorCalInterval(Convert.ToInt32(NumericUpDownSensorCalInterval.Value))
+        ObjFormPassword.Dispose()
     End Sub
 
     ''' <summary>
@@ -339,13 +341,15 @@ Partial Public Class FormMain
     Private Sub btnChangeMeterCorrectionFactor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeCorrectionFactor.Click
         Dim ObjFormPassword As FormPassword
         Dim frmMeterCorrection As FormMeterCorrectionFactor
-        ObjFormPassword = New FormPassword("kali")
+        ObjFormPassword = New FormPassword(CORRECTION_FACTOR_PASSWORD)
         ObjFormPassword.ShowDialog()
         If ObjFormPassword.DialogResult = DialogResult.OK Then
             frmMeterCorrection = New FormMeterCorrectionFactor
             frmMeterCorrection.EditDoubleMeterCorrectionFactor.Value.AsDouble = DisplayDoubleMeterCorrectionFactor.Value.AsDouble
             frmMeterCorrection.ShowDialog()
+            frmMeterCorrection.Dispose()
         End If
+        ObjFormPassword.Dispose()
     End Sub
 
     ''' <summary>

@@ -1,6 +1,7 @@
 ''' <summary>
-''' Asks for a password. OK gives DialogResult.OK only when the typed text is the expected one; a
-''' wrong one is refused with a message and the dialog stays open. Cancel gives Cancel.
+''' Asks for a password. OK gives DialogResult.OK only when the typed text's hash (see
+''' Calibration_Logic.PASSWORD_SALT) is the expected one; a wrong one is refused with a message and
+''' the dialog stays open. Cancel gives Cancel.
 ''' </summary>
 Public Class FormPassword
 
@@ -19,7 +20,8 @@ Public Class FormPassword
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        If txtPassword.Text = m_strExpected Then
+        Dim Hash As New System.Security.Cryptography.Rfc2898DeriveBytes(txtPassword.Text, System.Text.Encoding.UTF8.GetBytes(PASSWORD_SALT), 10000)
+        If Convert.ToBase64String(Hash.GetBytes(20)) = m_strExpected Then
             Me.DialogResult = DialogResult.OK
         Else
             MsgBox(FormMain.ResMgr.GetString("InvalidPassword", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, Me.Text)

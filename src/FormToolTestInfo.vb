@@ -28,8 +28,8 @@ Public Class FormToolTestInfo
 
         Dim MyInfo As New FarPoint.Win.Spread.PrintInfo
 
-        FpSpread1.ActiveSheet.PrintInfo.UseSmartPrint = True
-        FpSpread1.ActiveSheet.PrintInfo.Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
+        MyInfo.UseSmartPrint = True
+        MyInfo.Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
 
         MyInfo.ShowPrintDialog = True
         MyInfo.ShowGrid = False

@@ -126,7 +126,7 @@ Module Meter_Calibration
             Case CALIBRATION_STATES.IDLE
                 ' The password is asked for on every start. Cancelling the dialog or leaving the
                 ' serial number empty keeps the state IDLE.
-                strUser = "calmeter"
+                strUser = METER_CALIBRATION_PASSWORD
                 frmPassword = New FormPassword(strUser)
                 frmPassword.ShowDialog()
                 If frmPassword.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -146,6 +146,7 @@ Module Meter_Calibration
                         FormMain.EditStringMeterSerialNo.Enabled = False
                     End If
                 End If
+                frmPassword.Dispose()
 
                 Exit Select
             Case CALIBRATION_STATES.WAITING_FOR_ZERO

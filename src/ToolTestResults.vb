@@ -22,6 +22,7 @@ Module ToolTestResults
                 frmTestComments.DisplayIntegerNoOfDatapoints.Value.AsInteger = m_intToolTestNoOfDataPoints
                 frmTestComments.ShowDialog()
                 strTestComments = frmTestComments.rtbComments.Text
+                frmTestComments.Dispose()
             End If
 
             strDirPath = FormMain.m_strToolTestsResultsDirectory + "\" + FormMain.EditStringOperatorID.Value.AsString + "\"
@@ -50,9 +51,9 @@ Module ToolTestResults
                 ' ToString formats with the current culture. Where the decimal separator is a
                 ' comma, fields are separated by semicolons so values stay distinct, for example
                 ' 12,5;13,0;90.
-                Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                    'These languages use comma for a decimal
-                    Case "de", "fr", "cs", "it", "es", "nl"
+                Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                    'These cultures use comma for a decimal
+                    Case ","
                         fileTestReport.WriteLine(m_dblToolTestData(intCount).InitialTorque.ToString + ";" + m_dblToolTestData(intCount).FinalTorque.ToString + ";" + m_dblToolTestData(intCount).Angle.ToString)
                     Case Else
                         fileTestReport.WriteLine(m_dblToolTestData(intCount).InitialTorque.ToString + "," + m_dblToolTestData(intCount).FinalTorque.ToString + "," + m_dblToolTestData(intCount).Angle.ToString)

@@ -405,11 +405,11 @@ Module USB_Comm
         FormMain.SevenSegmentIntegerMeterCalADCounts.Value.AsInteger = intStatus
 
         strTorque = strStatus(2)
-        strTheCulture = Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-        ' The meter always uses a decimal point. In these languages it is shown with a comma, to
+        strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        ' The meter always uses a decimal point. Where the decimal separator is a comma it is shown with one, to
         ' match local display.
         Select Case strTheCulture
-            Case "de", "fr", "cs", "it", "es", "nl"  'Do comma conversion
+            Case ","  'Do comma conversion
                 strTorque = strTorque.Replace(".", ",")
         End Select
         FormMain.DisplayStringTorque.Value.AsString = strTorque & " " & strStatus(3)
@@ -585,12 +585,12 @@ Module USB_Comm
                 Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H52) & Chr(13), MSG_TIMEOUT)
             Case 1
 
-                strTheCulture = Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                ' Double.Parse uses the current culture, so for these decimal-comma languages the
+                strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                ' Double.Parse uses the current culture, so in decimal-comma cultures the
                 ' meter's points become commas before parsing. For example, "12.5" is read as
                 ' 12,5.
                 Select Case strTheCulture
-                    Case "de", "fr", "cs", "it", "es", "nl"  'Do comma conversion
+                    Case ","  'Do comma conversion
                         strResponseData(2) = strResponseData(2).Replace(".", ",")
                         strResponseData(3) = strResponseData(3).Replace(".", ",")
                         strResponseData(4) = strResponseData(4).Replace(".", ",")
@@ -729,9 +729,9 @@ Module USB_Comm
             ' Units 0 to 6 are torque units. Units of 7 and up are force units, indexed from 7 in
             ' cbUnits; for example, 9 selects force and index 2.
             shtUnits = Short.Parse(strResponseData(9))
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
+            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
             Select Case strTheCulture
-                Case "de", "fr", "cs", "it", "es", "nl"  'Do comma conversion
+                Case ","  'Do comma conversion
                     strResponseData(8) = strResponseData(8).Replace(".", ",")
             End Select
             FormMain.EditDoubleFullScale.Value.AsDouble = CvtFromNm(Double.Parse(strResponseData(8)), shtUnits)
@@ -757,9 +757,9 @@ Module USB_Comm
 
             CalibrationData.Units = Byte.Parse(strResponseData(9))
 
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
+            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
             Select Case strTheCulture
-                Case "de", "fr", "cs", "it", "es", "nl"  'Do comma conversion
+                Case ","  'Do comma conversion
                     strResponseData(10) = strResponseData(10).Replace(".", ",")
                     strResponseData(11) = strResponseData(11).Replace(".", ",")
                     strResponseData(12) = strResponseData(12).Replace(".", ",")
@@ -790,9 +790,9 @@ Module USB_Comm
         If 0 = intStatus Then
             MsgBox(FormMain.ResMgr.GetString("ErrorReadingSensorCalibrationData2FromSensor", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("Error1", Globalization.CultureInfo.CurrentCulture))
         Else
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
+            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
             Select Case strTheCulture
-                Case "de", "fr", "cs", "it", "es", "nl"  'Do comma conversion
+                Case ","  'Do comma conversion
                     strResponseData(2) = strResponseData(2).Replace(".", ",")
                     strResponseData(4) = strResponseData(4).Replace(".", ",")
                     strResponseData(5) = strResponseData(5).Replace(".", ",")
@@ -850,9 +850,9 @@ Module USB_Comm
         If intStatus = 1 Then
             'Save to structure
 
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
+            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
             Select Case strTheCulture
-                Case "de", "fr", "cs", "it", "es", "nl"  'Do comma conversion
+                Case ","  'Do comma conversion
                     strResponseData(5) = strResponseData(5).Replace(".", ",")
                     strResponseData(7) = strResponseData(7).Replace(".", ",")
             End Select
@@ -1514,8 +1514,8 @@ Module USB_Comm
 
                     ' In decimal-comma cultures the torque is written with a comma, so the column
                     ' separator becomes a semicolon.
-                    Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                        Case "de", "fr", "cs", "it", "es", "nl"
+                    Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                        Case ","
                             sw.Write(";")
                         Case Else
                             sw.Write(",")
@@ -2040,8 +2040,8 @@ Module USB_Comm
 
         ' Outgoing numbers are formatted in the current culture, and any decimal comma is turned
         ' back into a point because the comma separates fields. For example, 12,50 becomes 12.50.
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 
@@ -2052,24 +2052,24 @@ Module USB_Comm
         ' of 0.0125 is sent as 12.5000000000.
         strValue = String.Format("{0:F10}", CalibrationData.PosSlope1 * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue & ","
 
         strValue = String.Format("{0:F10}", CalibrationData.PosOffset1 * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue & ","
 
         strValue = String.Format("{0:F10}", CalibrationData.PosSlope2 * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue
@@ -2091,8 +2091,8 @@ Module USB_Comm
 
         strValue = String.Format("{0:F10}", CalibrationData.PosOffset2 * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue & ","
@@ -2101,32 +2101,32 @@ Module USB_Comm
 
         strValue = String.Format("{0:F10}", (CalibrationData.NegSlope1) * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue & ","
 
         strValue = String.Format("{0:F10}", CalibrationData.NegOffset1 * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue & ","
 
         strValue = String.Format("{0:F10}", CalibrationData.NegSlope2 * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue & ","
 
         strValue = String.Format("{0:F10}", CalibrationData.NegOffset2 * 1000.0R)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
         strData = strData & strValue & ","
@@ -2197,8 +2197,8 @@ Module USB_Comm
 
         strValue = dblTorqueInNm.ToString
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 
@@ -2207,8 +2207,8 @@ Module USB_Comm
         dblTorqueInNm = CvtToNm(FormMain.EditDoubleHighTolerance.Value.AsDouble, FormMain.cbToolTestUnits.SelectedIndex, FormMain.cbToolTestSensorType.SelectedIndex)
         strValue = dblTorqueInNm.ToString
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 
@@ -2230,8 +2230,8 @@ Module USB_Comm
 
         strValue = FormMain.EditDoubleAngleSetupAngleThreshold.Value.AsString
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 
@@ -2239,8 +2239,8 @@ Module USB_Comm
 
         strValue = FormMain.EditDoubleTA_AngleThreshold.Value.AsString
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 
@@ -2249,8 +2249,8 @@ Module USB_Comm
         dblTorqueInNm = CvtToNm(FormMain.EditDoubleTA_TorqueThreshold.Value.AsDouble, FormMain.cbToolTestUnits.SelectedIndex, FormMain.cbToolTestSensorType.SelectedIndex)
         strValue = dblTorqueInNm.ToString
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 
@@ -2266,8 +2266,8 @@ Module USB_Comm
             dblTorqueInNm = CvtToNm(FormMain.EditDoubleBoltAuditInitialThreshold.Value.AsDouble, FormMain.cbToolTestUnits.SelectedIndex, FormMain.cbToolTestSensorType.SelectedIndex)
             strValue = dblTorqueInNm.ToString
 
-            Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strValue = strValue.Replace(",", ".")
             End Select
 
@@ -2276,8 +2276,8 @@ Module USB_Comm
             dblTorqueInNm = CvtToNm(FormMain.EditDoubleBoltAuditFinalThreshold.Value.AsDouble, FormMain.cbToolTestUnits.SelectedIndex, FormMain.cbToolTestSensorType.SelectedIndex)
             strValue = dblTorqueInNm.ToString
 
-            Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strValue = strValue.Replace(",", ".")
             End Select
 
@@ -2286,8 +2286,8 @@ Module USB_Comm
             dblTorqueInNm = CvtToNm(FormMain.EditDoubleSpindleAuditInitialTorqueThreshold.Value.AsDouble, FormMain.cbToolTestUnits.SelectedIndex, FormMain.cbToolTestSensorType.SelectedIndex)
             strValue = dblTorqueInNm.ToString
 
-            Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strValue = strValue.Replace(",", ".")
             End Select
 
@@ -2295,8 +2295,8 @@ Module USB_Comm
 
             strValue = FormMain.EditDoubleSpindleAuditLowAngleThreshold.Value.AsString
 
-            Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strValue = strValue.Replace(",", ".")
             End Select
 
@@ -2305,8 +2305,8 @@ Module USB_Comm
 
             strValue = FormMain.EditDoubleSpindleAuditHighAngleThreshold.Value.AsString
 
-            Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-                Case "de", "fr", "cs", "it", "es", "nl"
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                Case ","
                     strValue = strValue.Replace(",", ".")
             End Select
 
@@ -2416,8 +2416,8 @@ Module USB_Comm
 
         strValue = String.Format("{0:F10}", CalibrationData.BridgeGain)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 
@@ -2425,8 +2425,8 @@ Module USB_Comm
         strData = strData & CalibrationData.BridgeOffset.ToString & ","
         strValue = String.Format("{0:F10}", CalibrationData.BrushlessGain)
 
-        Select Case Globalization.CultureInfo.CurrentCulture.TwoLetterISOLanguageName
-            Case "de", "fr", "cs", "it", "es", "nl"
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            Case ","
                 strValue = strValue.Replace(",", ".")
         End Select
 

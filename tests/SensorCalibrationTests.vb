@@ -67,6 +67,19 @@ Public Class SensorCalibrationTests
         Dim Before() As String = Ui.Printed()
         Ui.Click(F.btnPrintResults)
         Assert.Contains("Zero Point", Ui.PrintedText(Before))
+
+        ' Two equal readings give no slope: the calibration stops, and nothing is shown, stored or sent.
+        Meter.Counts = 2000
+        Ui.Click(F.btnStart)
+        Ui.TypeAndPress("eingang", "OK")
+        Ui.WaitFor(Function() F.rtbInstructions.Text.StartsWith("Place 10% CW torque on the sensor."))
+        Ui.Click(F.btnStart)
+        Ui.WaitFor(Function() F.rtbInstructions.Text.StartsWith("Place 100% CW torque on the sensor."))
+        Ui.Click(F.btnStart)
+        Assert.Equal("Arithmetic operation resulted in an overflow.", Ui.Answer())
+        Ui.WaitFor(Function() F.rtbInstructions.Text.StartsWith("Calibration process stopped."))
+        Assert.Single(Meter.Requests("I"c))
+        Assert.Equal(intRows + 1, Ui.Get(Function() Sheet.RowCount))
     End Sub
 
     <Fact>
@@ -110,6 +123,11 @@ Public Class SensorCalibrationTests
         Ui.Click(F.btnMux)
         Assert.Equal("Mux 1-wire device programmed successfully.", Ui.Answer())
         Assert.Equal("\MUX-S", Meter.Requests("\"c).Single())
+        Dim Latin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)
+        Dim strProgram As String = Latin1.GetString(IO.File.ReadAllBytes(GetType(FormMain).Assembly.Location))
+        For Each strPassword As String In {"eingang", "allow this", "datum", "kali", "calmeter"}
+            Assert.DoesNotContain(Latin1.GetString(Text.Encoding.Unicode.GetBytes(strPassword)), strProgram)
+        Next
     End Sub
 
     <Fact>

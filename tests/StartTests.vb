@@ -68,6 +68,9 @@ Public Class StartTests
         Assert.StartsWith("1" & vbTab, Lines(1))
         Assert.StartsWith("8" & vbTab, Lines(5))
         Assert.StartsWith("False" & vbTab, Lines(8))
+        ' A cut-off settings file is read as a missing one, so the defaults take its place.
+        IO.File.WriteAllLines(IO.Path.Combine(Ui.DataPath, "Cut.cfg"), Lines.Take(3))
+        Assert.False(Ui.Get(Function() F.ReadCfg("\Cut.cfg")))
         Ui.Do(Sub()
                   F.m_blnIgnoreChanges = True
                   F.EditStringOperatorID.Text = "Bart"

@@ -72,6 +72,15 @@ Public Class ToolTestTests
         Ui.WaitFor(Function() F.EditStringToolTestName.Value.AsString = "Old1")
         Assert.Equal({"old comment"}, Ui.Get(Function() F.rtbToolTestComments.Lines).Where(Function(l) l <> "").ToArray())
         Assert.Equal(9.5, Ui.Get(Function() F.EditDoubleSpindleAuditHighAngleThreshold.Value.AsDouble))
+
+        ' A file of a later version with more digits has its comments read too.
+        Dim Later() As String = CType(Versioned.Clone(), String())
+        Later(0) = "Tool Test File Version: 10.0.0.0"
+        Later(1) = "Later1"
+        Ui.Click(F.btnOpen)
+        Ui.TypeAndPress(TestFile("later.tst", Later), "Open")
+        Ui.WaitFor(Function() F.EditStringToolTestName.Value.AsString = "Later1")
+        Assert.Equal({"first line", "second line"}, Ui.Get(Function() F.rtbToolTestComments.Lines).Where(Function(l) l <> "").ToArray())
     End Sub
 
     <Fact>
@@ -181,6 +190,28 @@ Public Class ToolTestTests
         Assert.Equal(F.EditStringOperatorID.Value.AsString, IO.Path.GetFileName(IO.Path.GetDirectoryName(strFile)))
         Assert.Equal({"Test Name: Test1", "Time Stamp: 2026-01-02 10:00:00", "Sensor Serial No: SN1", "Tool Serial No: TSN1",
                       "Starting Datapoint: 5", "No. Of Datapoints: 2", "Comments: good run", "1.5,2.5,30", "1.6,2.6,31"}, IO.File.ReadAllLines(strFile))
+
+        ' In any culture whose decimal separator is a comma, the meter's points are read and the columns split by semicolons.
+        Meter.Replies("Q"c) = Function(r) "Q,1,Test2,2026-01-02 11:00:00,SN1,TSN1,5,2"
+        intPoints = 0
+        ' The culture is set where the program's own events will see it, outside the test's context.
+        Dim Culture As Globalization.CultureInfo = Ui.Get(Function() Threading.Thread.CurrentThread.CurrentCulture)
+        Using Threading.ExecutionContext.SuppressFlow()
+            Ui.Do(Sub() Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL"))
+        End Using
+        Try
+            Ui.Click(F.btnDownload)
+            Ui.Press(Ui.Dialog(), "OK")
+            Ui.TypeAndPress("", "Exit")
+            Ui.Sent("R"c, 2)
+            Ui.WaitFor(Function() Not USB_Comm.WaitingForResponse())
+        Finally
+            Using Threading.ExecutionContext.SuppressFlow()
+                Ui.Do(Sub() Threading.Thread.CurrentThread.CurrentCulture = Culture)
+            End Using
+        End Try
+        strFile = IO.Directory.GetFiles(strFolder, "Test2 2026-01-02 11-00-00.csv", IO.SearchOption.AllDirectories).Single()
+        Assert.Equal({"1,5;2,5;30", "1,6;2,6;31"}, IO.File.ReadAllLines(strFile).Skip(7))
     End Sub
 
     <Fact>
