@@ -556,9 +556,8 @@ Module USB_Comm
                 ' Points for each test are stored from index 0. The previous test's points were
                 ' passed to StoreToolTestResults before this header was requested.
                 m_intResultsReceived = 0
-                ' Chr(&H53) is S, GET_FIRST_TOOL_TEST_DATA_POINT. It is sent from inside the reply
-                ' loop, so SendData queues it.
-                Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H53) & Chr(13), MSG_TIMEOUT)
+                ' It is sent from inside the reply loop, so SendData queues it.
+                Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & GET_FIRST_TOOL_TEST_DATA_POINT & Chr(13), MSG_TIMEOUT)
 
             Case Else
                 MsgBox(FormMain.ResMgr.GetString("UnknownResponseFromGetToolTestHeader", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("DownloadResults", Globalization.CultureInfo.CurrentCulture))
@@ -578,11 +577,11 @@ Module USB_Comm
         intStatus = Integer.Parse(strResponseData(1))
 
         Select Case intStatus
-            ' Status 0 ends this test's points. They are stored first, and only then does
-            ' Chr(&H52), R, ask for the next header.
+            ' Status 0 ends this test's points. They are stored first, and only then is the
+            ' next header asked for.
             Case 0
                 StoreToolTestResults()
-                Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H52) & Chr(13), MSG_TIMEOUT)
+                Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & GET_NEXT_TOOL_TEST_HEADER & Chr(13), MSG_TIMEOUT)
             Case 1
 
                 strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
@@ -603,8 +602,7 @@ Module USB_Comm
 
                 m_intResultsReceived += 1
 
-                ' Chr(&H54) is T, GET_NEXT_TOOL_TEST_DATA_POINT.
-                Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H54) & Chr(13), MSG_TIMEOUT)
+                Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & GET_NEXT_TOOL_TEST_DATA_POINT & Chr(13), MSG_TIMEOUT)
 
             Case Else
                 MsgBox(FormMain.ResMgr.GetString("UnknownResponseFromGetToolTestResults", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("DownloadResults", Globalization.CultureInfo.CurrentCulture))
@@ -1968,9 +1966,8 @@ Module USB_Comm
         Dim objMsg As Msg
 
         If (Not MeterOnline(m_intCurrentMeter)) Then
-            ' Chr(&H43) is C, GET_FIRMWARE_REVISION. An offline meter is only asked for its
-            ' revision, and the reply marks it ONLINE.
-            SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H43) & Chr(13), MSG_TIMEOUT)
+            ' An offline meter is only asked for its revision, and the reply marks it ONLINE.
+            SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & GET_FIRMWARE_REVISION & Chr(13), MSG_TIMEOUT)
         Else
 
             If Not m_blnWaitingForResponse Then 'no response
@@ -1992,9 +1989,9 @@ Module USB_Comm
                     DeleteNextToolTest()
                 Else
                     If FormMain.m_blnDataLogging = False Then
-                        ' Chr(&H44) is D, STATUS_REQUEST. Polling pauses during data logging,
-                        ' since the port then carries data point frames.
-                        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H44) & Chr(13), MSG_TIMEOUT)
+                        ' Polling pauses during data logging, since the port then carries data
+                        ' point frames.
+                        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & STATUS_REQUEST & Chr(13), MSG_TIMEOUT)
                     End If
 
                 End If
@@ -2028,7 +2025,7 @@ Module USB_Comm
         Dim strValue As String
 
         strData = Chr(&HA) 'LF
-        strData = strData & Chr(&H49) 'I
+        strData = strData & WRITE_SENSOR_CALIBRATION_DATA1
         strData = strData & CalibrationData.TimeStamp & ","
         strData = strData & CalibrationData.SensorModel & ","
         strData = strData & CalibrationData.SerialNo & ","
@@ -2087,7 +2084,7 @@ Module USB_Comm
         ' Field order matches the READ_SENSOR_CALIBRATION_DATA2 reply, with slopes and offsets
         ' scaled by 1000.
         strData = Chr(10) 'LF
-        strData = strData & Chr(&H4A) 'J
+        strData = strData & WRITE_SENSOR_CALIBRATION_DATA2
 
         strValue = String.Format("{0:F10}", CalibrationData.PosOffset2 * 1000.0R)
 
@@ -2142,14 +2139,12 @@ Module USB_Comm
     End Sub
 
     Public Sub ReadCalibrationData1()
-        ' Chr(&H47) is G, READ_SENSOR_CALIBRATION_DATA1. Its reply requests part 2, whose reply
-        ' opens the calibration data form.
-        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H47) & Chr(13), LONG_MSG_TIMEOUT)
+        ' Its reply requests part 2, whose reply opens the calibration data form.
+        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & READ_SENSOR_CALIBRATION_DATA1 & Chr(13), LONG_MSG_TIMEOUT)
     End Sub
 
     Public Sub ReadCalibrationData2()
-        ' Chr(&H48) is H, READ_SENSOR_CALIBRATION_DATA2.
-        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H48) & Chr(13), LONG_MSG_TIMEOUT)
+        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & READ_SENSOR_CALIBRATION_DATA2 & Chr(13), LONG_MSG_TIMEOUT)
     End Sub
 
     Public Sub SendUpdateCalDate(ByRef strCalDate As String)
@@ -2177,7 +2172,7 @@ Module USB_Comm
         Dim strValue As String
 
         Dim strData As String = Chr(&HA)
-        strData = strData & Chr(&H4E)
+        strData = strData & WRITE_TOOL_TEST
         strData = strData & FormMain.EditStringToolTestName.Value.AsString & ","
         strData = strData & FormMain.EditStringToolTestsSensorModel.Value.AsString & ","    'Model
         strData = strData & FormMain.EditStringToolTestsToolSerialNo.Value.AsString & ","   'ToolSerialNo
@@ -2327,8 +2322,7 @@ Module USB_Comm
     End Sub
 
     Public Sub ClearToolDataMemory()
-        ' Chr(&H50) is P, CLEAR_TOOL_TEST_DATA.
-        Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H50) & Chr(13), MSG_TIMEOUT)
+        Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & CLEAR_TOOL_TEST_DATA & Chr(13), MSG_TIMEOUT)
     End Sub
 
     ''' <summary>
@@ -2341,9 +2335,8 @@ Module USB_Comm
         FormMain.Cursor = System.Windows.Forms.Cursors.WaitCursor
         m_intResultsReceived = 0
 
-        ' Chr(&H51) is Q, GET_FIRST_TOOL_TEST_HEADER. True can also mean the request was only
-        ' queued.
-        If Not SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H51) & Chr(13), MSG_TIMEOUT) Then
+        ' True can also mean the request was only queued.
+        If Not SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & GET_FIRST_TOOL_TEST_HEADER & Chr(13), MSG_TIMEOUT) Then
             MsgBox(FormMain.ResMgr.GetString("NoResponseFromMeter", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("DownloadResults", Globalization.CultureInfo.CurrentCulture))
             FormMain.Cursor = System.Windows.Forms.Cursors.Default
         End If
@@ -2410,7 +2403,7 @@ Module USB_Comm
         ' Sent order is time stamp, serial number, bridge gain, bridge offset, brushless gain,
         ' brushless offset. The read reply lists brushless before bridge.
         strData = Chr(&HA) 'LF
-        strData = strData & Chr(&H55) 'U
+        strData = strData & WRITE_METER_CALIBRATION_DATA
         strData = strData & CalibrationData.TimeStamp & ","
         strData = strData & CalibrationData.MeterSerialNo & ","
 
@@ -2442,20 +2435,17 @@ Module USB_Comm
     'Get Meter Calibration
     Public Sub GetMeterCalibration()
 
-        ' Chr(&H56) is V, READ_METER_CALIBRATION_DATA.
-        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H56) & Chr(13), MSG_TIMEOUT)
+        SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & READ_METER_CALIBRATION_DATA & Chr(13), MSG_TIMEOUT)
 
     End Sub
 
     Public Sub StartDataLogging()
-        ' Chr(&H57) is W, START_DATA_LOGGING. The DATA_LOG_STARTED reply starts the reading of
-        ' data points.
-        Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H57) & Chr(13), MSG_TIMEOUT)
+        ' The DATA_LOG_STARTED reply starts the reading of data points.
+        Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & START_DATA_LOGGING & Chr(13), MSG_TIMEOUT)
     End Sub
 
     Public Sub StopDataLogging()
-        ' Chr(&H58) is X, STOP_DATA_LOGGING.
-        Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H58) & Chr(13), MSG_TIMEOUT)
+        Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & STOP_DATA_LOGGING & Chr(13), MSG_TIMEOUT)
     End Sub
 
     Public Function SendMuxInfo(ByRef strSerialNo As String) As Boolean
@@ -2584,8 +2574,7 @@ Module USB_Comm
     '**********************************************************************
     Public Function GetMeterCorrectionFactor() As Boolean
 
-        ' Chr(&H66) is f, GET_METER_CORRECTION_FACTOR.
-        If Not SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & Chr(&H66) & Chr(13), MSG_TIMEOUT) Then
+        If Not SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & GET_METER_CORRECTION_FACTOR & Chr(13), MSG_TIMEOUT) Then
             MsgBox(FormMain.ResMgr.GetString("NoResponseFromMeter", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("MeterCorrectionFactor", Globalization.CultureInfo.CurrentCulture))
             Return (False)
         Else
