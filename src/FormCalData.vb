@@ -50,7 +50,7 @@ Public Class FormCalData
             lblAngleTransducer.Text = FormMain.ResMgr.GetString("AngleTransducer", CultureInfo.CurrentCulture) & ":"
             ' The range label is not localised. Units codes of 7 and above select kN, lower codes
             ' select N-m.
-            If (CalibrationData.Units >= 7) Then
+            If (CalibrationData.Units >= NO_OF_TORQUE_SENSOR_UNITS) Then
                 lblRange.Text = "Full Scale (kN):"
             Else
                 lblRange.Text = "Full Scale (N-m):"

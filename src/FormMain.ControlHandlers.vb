@@ -208,7 +208,7 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub cbToolTestSensorType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbToolTestSensorType.SelectedIndexChanged
         cbToolTestUnits.Items.Clear()
-        If cbToolTestSensorType.SelectedIndex = 0 Then
+        If cbToolTestSensorType.SelectedIndex = TORQUE_SENSOR Then
             cbToolTestUnits.Items.AddRange(New Object() {"Lbf.in", "Lbf.ft", "Ozf.in", "Kgf.cm", "Kgf.m", "N.m", "cN.m"})
             cbMode.Enabled = True
         Else
@@ -247,7 +247,7 @@ Partial Public Class FormMain
     ''' </summary>
     Public Sub EnableBoltAuditMode(ByVal Enable As Boolean)
         gbBoltAuditMode.Enabled = Enable
-        If (False = Enable) AndAlso (4 = cbMode.SelectedIndex) Then cbMode.SelectedIndex = 0
+        If (False = Enable) AndAlso (BOLT_AUDIT_MODE = cbMode.SelectedIndex) Then cbMode.SelectedIndex = 0
     End Sub
 
     Private Sub btnReadCfg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadCfg.Click
@@ -353,15 +353,15 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Index 4 is Bolt Audit Mode. When bit value 2 of m_lngMeterSystemCfg is clear, that entry is
+    ''' Index 4 is Bolt Audit Mode. When m_lngMeterSystemCfg does not enable it, that entry is
     ''' skipped one step in the direction of travel. For example, moving from 3 to 4 lands on 5, and
     ''' moving from 5 to 4 lands on 3. The assignment re-enters this handler with the new index,
     ''' which then records the last mode.
     ''' </summary>
     Private Sub cbMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbMode.SelectedIndexChanged
         If False = m_blnIgnoreChanges Then
-            If 4 = cbMode.SelectedIndex Then 'Bolt Audit Mode
-                If 0 = (m_lngMeterSystemCfg And 2) Then
+            If BOLT_AUDIT_MODE = cbMode.SelectedIndex Then
+                If 0 = (m_lngMeterSystemCfg And METER_CONFIGURATION_FLAGS.BOLT_AUDIT_ENABLED) Then
                     If cbMode.SelectedIndex > m_intLastMeterMode Then
                         cbMode.SelectedIndex += 1
                     Else

@@ -455,11 +455,11 @@ Partial Public Class FormMain
     Function GetTransducerType() As Integer
         Dim intTransducerType As Integer = 0
         If rbBridge.Checked Then
-            Return 0
+            Return BRIDGE_TRANSDUCER_TYPE
         ElseIf rbBrushless.Checked Then
-            Return 1
+            Return BRUSHLESS_TRANSDUCER_TYPE
         ElseIf rbInternal.Checked Then
-            Return 2
+            Return INTERNAL_TRANSDUCER_TYPE
         Else
             Return -1
         End If

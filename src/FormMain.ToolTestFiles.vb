@@ -74,10 +74,10 @@ Partial Public Class FormMain
             strLine = SR.ReadLine
             strLineSplit = Split(strLine, vbTab & ";")
             ' If the file contains Test mode (index 4) and the meter config doesn't support it, revert to variable mode (index 0)
-            If Int16.Parse(strLineSplit(0)) = 4 Then
-                ' Mode index 4 is kept only when the bit with value 2 is set in the meter
-                ' system configuration. Any nonzero result of the And counts as True.
-                If USB_Comm.m_lngMeterSystemCfg And 2 Then
+            If Int16.Parse(strLineSplit(0)) = BOLT_AUDIT_MODE Then
+                ' Bolt audit mode is kept only when the meter system configuration allows it.
+                ' Any nonzero result of the And counts as True.
+                If USB_Comm.m_lngMeterSystemCfg And METER_CONFIGURATION_FLAGS.BOLT_AUDIT_ENABLED Then
                     cbMode.SelectedIndex = Int16.Parse(strLineSplit(0))
                 Else
                     cbMode.SelectedIndex = 0
@@ -98,11 +98,11 @@ Partial Public Class FormMain
             ' example, 9 selects sensor type 1 with units index 2.
             val = Int16.Parse(strLineSplit(0))
             Select Case val
-                Case Is >= 7
-                    cbToolTestSensorType.SelectedIndex = 1
-                    cbToolTestUnits.SelectedIndex = val - 7
+                Case Is >= NO_OF_TORQUE_SENSOR_UNITS
+                    cbToolTestSensorType.SelectedIndex = FORCE_SENSOR
+                    cbToolTestUnits.SelectedIndex = val - NO_OF_TORQUE_SENSOR_UNITS
                 Case Else
-                    cbToolTestSensorType.SelectedIndex = 0
+                    cbToolTestSensorType.SelectedIndex = TORQUE_SENSOR
                     cbToolTestUnits.SelectedIndex = val
             End Select
 
@@ -295,11 +295,11 @@ Partial Public Class FormMain
             SW.WriteLine(EditStringToolTestsToolSerialNo.Value.AsString + vbTab & ";" & "Tool Serial No.")
             SW.WriteLine(cbMode.SelectedIndex.ToString + vbTab & ";" & "Mode Index")
 
-            If cbToolTestSensorType.SelectedIndex = 0 Then
+            If cbToolTestSensorType.SelectedIndex = TORQUE_SENSOR Then
                 SW.WriteLine(cbToolTestUnits.SelectedIndex.ToString + vbTab & ";" & "Units Index")
             Else
                 ' This mirrors the reader: sensor type 1 stores its units index plus 7.
-                SW.WriteLine((cbToolTestUnits.SelectedIndex + 7).ToString + vbTab & ";" & "Units Index")
+                SW.WriteLine((cbToolTestUnits.SelectedIndex + NO_OF_TORQUE_SENSOR_UNITS).ToString + vbTab & ";" & "Units Index")
             End If
 
             SW.WriteLine(cbFilter.SelectedIndex.ToString + vbTab & ";" & "Filter Index")

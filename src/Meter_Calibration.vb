@@ -134,10 +134,10 @@ Module Meter_Calibration
                         MsgBox(FormMain.ResMgr.GetString("EnterAMeterSerialNumberFirst", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("MeterCalibrationError", Globalization.CultureInfo.CurrentCulture))
 
                     Else
-                        ' The brushless stages run after SendTransducerType(1) and the bridge
-                        ' stages after SendTransducerType(0).
+                        ' The brushless stages run after the brushless transducer type is sent
+                        ' and the bridge stages after the bridge type.
                         SendCalibrationMode(1)
-                        SendTransducerType(1)
+                        SendTransducerType(BRUSHLESS_TRANSDUCER_TYPE)
                         FormMain.rtbMeterCalInstructions.Text = FormMain.ResMgr.GetString("ConnectMeterCalibrationFixture", Globalization.CultureInfo.CurrentCulture)
                         FormMain.rtbMeterCalInstructions.Text += vbCrLf + FormMain.ResMgr.GetString("SetSwitchToZeroPosition", Globalization.CultureInfo.CurrentCulture)
                         FormMain.rtbMeterCalInstructions.Text += vbCrLf + FormMain.ResMgr.GetString("PressContinueButtonWhenReady", Globalization.CultureInfo.CurrentCulture)
@@ -172,7 +172,7 @@ Module Meter_Calibration
                     intReadings(BRUSHLESS_ZERO_READING) = NewADCounts
                     ' Switching the transducer type is followed by SETTLING_DELAY readings that
                     ' are discarded before the bridge channel is measured.
-                    SendTransducerType(0)
+                    SendTransducerType(BRIDGE_TRANSDUCER_TYPE)
                     blnWaitingForData = True
                     intSettlingCtr = 0
                     CalibrationState = CALIBRATION_STATES.SETTLING_DELAY_ZERO
@@ -201,7 +201,7 @@ Module Meter_Calibration
 
                 If StableReadingCounts(NewADCounts) Then
                     intReadings(BRIDGE_ZERO_READING) = NewADCounts
-                    SendTransducerType(1)
+                    SendTransducerType(BRUSHLESS_TRANSDUCER_TYPE)
                     Beep()
                     FormMain.rtbMeterCalInstructions.Text = FormMain.ResMgr.GetString("SetSwitchToReferencePosition", Globalization.CultureInfo.CurrentCulture)
                     FormMain.rtbMeterCalInstructions.Text += vbCrLf + FormMain.ResMgr.GetString("PressContinueButtonWhenReady", Globalization.CultureInfo.CurrentCulture)
@@ -233,7 +233,7 @@ Module Meter_Calibration
                 ' the zero stages.
                 If StableReadingPercentage(NewADCounts) Then
                     intReadings(BRUSHLESS_FULLSCALE_READING) = NewADCounts
-                    SendTransducerType(0)
+                    SendTransducerType(BRIDGE_TRANSDUCER_TYPE)
                     blnWaitingForData = True
                     intSettlingCtr = 0
                     CalibrationState = CALIBRATION_STATES.SETTLING_DELAY_FULL_SCALE
@@ -264,7 +264,7 @@ Module Meter_Calibration
                 If StableReadingPercentage(NewADCounts) Then
                     intReadings(BRIDGE_FULLSCALE_READING) = NewADCounts
 
-                    SendTransducerType(1)
+                    SendTransducerType(BRUSHLESS_TRANSDUCER_TYPE)
                     Beep()
 
                     CalcCalibrationValues()

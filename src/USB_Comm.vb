@@ -700,17 +700,17 @@ Module USB_Comm
                 FormMain.rbBridge.Checked = True
                 FormMain.rbBrushless.Checked = False
                 FormMain.rbInternal.Checked = False
-                CalibrationData.SensorType = 0
+                CalibrationData.SensorType = BRIDGE_TRANSDUCER_TYPE
             ElseIf strTemp = "1" Then
                 FormMain.rbBridge.Checked = False
                 FormMain.rbBrushless.Checked = True
                 FormMain.rbInternal.Checked = False
-                CalibrationData.SensorType = 1
+                CalibrationData.SensorType = BRUSHLESS_TRANSDUCER_TYPE
             ElseIf strTemp = "2" Then
                 FormMain.rbBridge.Checked = False
                 FormMain.rbBrushless.Checked = False
                 FormMain.rbInternal.Checked = True
-                CalibrationData.SensorType = 2
+                CalibrationData.SensorType = INTERNAL_TRANSDUCER_TYPE
             End If
             FormMain.m_blnIgnoreChanges = False
             Application.DoEvents()
@@ -739,13 +739,13 @@ Module USB_Comm
             CalibrationData.Range = Single.Parse(strResponseData(8))
 
             'Force the unit value to change so the program updates slopes and such.
-            If shtUnits >= 7 Then
+            If shtUnits >= NO_OF_TORQUE_SENSOR_UNITS Then
                 FormMain.rbTorqueSensor.Checked = False
                 FormMain.rbForceSensor.Checked = True
                 ' Lets the sensor type change be handled before SelectedIndex is set, so the unit
                 ' change that follows is seen against the right unit list.
                 Application.DoEvents()
-                FormMain.cbUnits.SelectedIndex = shtUnits - 7
+                FormMain.cbUnits.SelectedIndex = shtUnits - NO_OF_TORQUE_SENSOR_UNITS
             Else
                 FormMain.rbTorqueSensor.Checked = True
                 FormMain.rbForceSensor.Checked = False
@@ -2178,12 +2178,12 @@ Module USB_Comm
         strData = strData & FormMain.EditStringToolTestsToolSerialNo.Value.AsString & ","   'ToolSerialNo
         strData = strData & FormMain.cbMode.SelectedIndex.ToString & ","
 
-        If FormMain.cbToolTestSensorType.SelectedIndex = 0 Then 'Brushless
+        If FormMain.cbToolTestSensorType.SelectedIndex = TORQUE_SENSOR Then
             strData = strData & FormMain.cbToolTestUnits.SelectedIndex.ToString & ","
         Else
             ' Units beyond the torque list are sent offset by 7, matching the read side, where
             ' units of 7 or more select a force sensor. For example, force index 1 is sent as 8.
-            strData = strData & (FormMain.cbToolTestUnits.SelectedIndex + 7).ToString & ","
+            strData = strData & (FormMain.cbToolTestUnits.SelectedIndex + NO_OF_TORQUE_SENSOR_UNITS).ToString & ","
         End If
 
         strData = strData & FormMain.cbFilter.SelectedIndex.ToString & ","
