@@ -346,14 +346,12 @@ Module Calibration_Logic
         Dim frmPassword As FormPassword
 
         Try
-            Dim strPassword As String
             Select Case CalibrationState
                 Case CALIBRATION_STATES.IDLE
                     ' Calibration isn't running so nothing else to do here.
                 Case CALIBRATION_STATES.INIT
 
-                    strPassword = SYSTEM_PASSWORD
-                    frmPassword = New FormPassword(strPassword)
+                    frmPassword = New FormPassword(SYSTEM_PASSWORD)
                     frmPassword.ShowDialog()
                     ' If the password is not confirmed or a field check fails, the state stays
                     ' INIT, so the next call runs these checks again.
@@ -673,8 +671,7 @@ Module Calibration_Logic
         ' Fit the columns in the spreadsheet
         For intCnt = 0 To FormMain.FpSpread1.ActiveSheet.ColumnCount - 1
             ' A margin of 5 is added to each column's preferred width.
-            Dim i As Integer = CInt(FormMain.FpSpread1.ActiveSheet.GetPreferredColumnWidth(intCnt))
-            FormMain.FpSpread1.ActiveSheet.SetColumnWidth(intCnt, i + 5)
+            FormMain.FpSpread1.ActiveSheet.SetColumnWidth(intCnt, CInt(FormMain.FpSpread1.ActiveSheet.GetPreferredColumnWidth(intCnt)) + 5)
         Next
         ' Make sure the last line is visible
         intMax = FormMain.FpSpread1.ActiveSheet.RowCount - FormMain.FpSpread1.GetViewportPreferredHeight(0)
@@ -756,12 +753,12 @@ Module Calibration_Logic
         Dim dblSlope As Double
         Dim dblYValue As Double
         Dim dblMaxADCounts As Double
-        Dim sngADCounts(MAX_CAL_READINGS - 1) As Double
+        Dim dblADCounts(MAX_CAL_READINGS - 1) As Double
 
         Try
             For i = 0 To MAX_CAL_READINGS - 1
                 ' Every slot is normalized, including ones not measured in this run.
-                sngADCounts(i) = NormalizedADCounts(FormMain.GetTransducerType(), intReadings(i))
+                dblADCounts(i) = NormalizedADCounts(FormMain.GetTransducerType(), intReadings(i))
             Next
 
             If FormMain.rb2PointCalibration.Checked Then
@@ -780,8 +777,8 @@ Module Calibration_Logic
                 ' slope = (10 − 1) / 18000 = 0.0005 and offset = 10 − 0.0005 × 20000 = 0. Equal
                 ' readings make the divisor zero, and the Double result is infinite rather than an
                 ' exception.
-                dblSlope = (dblMaxADCounts - dblYValue) / (sngADCounts(POS_100_PERCENT_READING) - sngADCounts(POS_10_PERCENT_READING))
-                dblOffset = dblMaxADCounts - dblSlope * sngADCounts(POS_100_PERCENT_READING)
+                dblSlope = (dblMaxADCounts - dblYValue) / (dblADCounts(POS_100_PERCENT_READING) - dblADCounts(POS_10_PERCENT_READING))
+                dblOffset = dblMaxADCounts - dblSlope * dblADCounts(POS_100_PERCENT_READING)
                 CalibrationData.PosSlope1 = CSng(dblSlope)
                 CalibrationData.PosOffset1 = CSng(dblOffset)
 
@@ -798,8 +795,8 @@ Module Calibration_Logic
                 ' -----------
                 dblYValue = dblMaxADCounts * 0.1
                 ' The same fit with both loads negated, e.g. −1 Nm and −10 Nm for a 10 Nm sensor.
-                dblSlope = (dblMaxADCounts - dblYValue) / (sngADCounts(NEG_100_PERCENT_READING) - sngADCounts(NEG_10_PERCENT_READING))
-                dblOffset = dblMaxADCounts - dblSlope * sngADCounts(NEG_100_PERCENT_READING)
+                dblSlope = (dblMaxADCounts - dblYValue) / (dblADCounts(NEG_100_PERCENT_READING) - dblADCounts(NEG_10_PERCENT_READING))
+                dblOffset = dblMaxADCounts - dblSlope * dblADCounts(NEG_100_PERCENT_READING)
                 CalibrationData.NegSlope1 = CSng(dblSlope)
                 CalibrationData.NegOffset1 = CSng(dblOffset)
 
@@ -822,8 +819,8 @@ Module Calibration_Logic
                 ' 1) / 8000 = 0.0005 and segment 2 slope = (10 − 5) / 10000 = 0.0005.
                 dblYValue = dblMaxADCounts * 0.1
                 dblMaxADCounts = dblMaxADCounts * 0.5
-                dblSlope = (dblMaxADCounts - dblYValue) / (sngADCounts(POS_50_PERCENT_READING) - sngADCounts(POS_10_PERCENT_READING))
-                dblOffset = dblMaxADCounts - dblSlope * sngADCounts(POS_50_PERCENT_READING)
+                dblSlope = (dblMaxADCounts - dblYValue) / (dblADCounts(POS_50_PERCENT_READING) - dblADCounts(POS_10_PERCENT_READING))
+                dblOffset = dblMaxADCounts - dblSlope * dblADCounts(POS_50_PERCENT_READING)
                 CalibrationData.PosSlope1 = CSng(dblSlope)
                 CalibrationData.PosOffset1 = CSng(dblOffset)
 
@@ -831,8 +828,8 @@ Module Calibration_Logic
                 ' ------------
                 dblMaxADCounts = CvtToNm(FormMain.EditDoubleFullScale.Value.AsDouble, FormMain.cbUnits.SelectedIndex, CInt(IIf(FormMain.rbTorqueSensor.Checked, TORQUE_SENSOR, FORCE_SENSOR)))
                 dblYValue = dblMaxADCounts * 0.5
-                dblSlope = (dblMaxADCounts - dblYValue) / (sngADCounts(POS_100_PERCENT_READING) - sngADCounts(POS_50_PERCENT_READING))
-                dblOffset = dblMaxADCounts - dblSlope * sngADCounts(POS_100_PERCENT_READING)
+                dblSlope = (dblMaxADCounts - dblYValue) / (dblADCounts(POS_100_PERCENT_READING) - dblADCounts(POS_50_PERCENT_READING))
+                dblOffset = dblMaxADCounts - dblSlope * dblADCounts(POS_100_PERCENT_READING)
                 CalibrationData.PosSlope2 = CSng(dblSlope)
                 CalibrationData.PosOffset2 = CSng(dblOffset)
 
@@ -843,8 +840,8 @@ Module Calibration_Logic
                 dblMaxADCounts = CvtToNm(FormMain.EditDoubleFullScale.Value.AsDouble, FormMain.cbUnits.SelectedIndex, CInt(IIf(FormMain.rbTorqueSensor.Checked, TORQUE_SENSOR, FORCE_SENSOR)))
                 dblYValue = -dblMaxADCounts * 0.1
                 dblMaxADCounts = -dblMaxADCounts * 0.5
-                dblSlope = (dblMaxADCounts - dblYValue) / (sngADCounts(NEG_50_PERCENT_READING) - sngADCounts(NEG_10_PERCENT_READING))
-                dblOffset = dblMaxADCounts - dblSlope * sngADCounts(NEG_50_PERCENT_READING)
+                dblSlope = (dblMaxADCounts - dblYValue) / (dblADCounts(NEG_50_PERCENT_READING) - dblADCounts(NEG_10_PERCENT_READING))
+                dblOffset = dblMaxADCounts - dblSlope * dblADCounts(NEG_50_PERCENT_READING)
                 CalibrationData.NegSlope1 = CSng(dblSlope)
                 CalibrationData.NegOffset1 = CSng(dblOffset)
 
@@ -853,8 +850,8 @@ Module Calibration_Logic
                 dblMaxADCounts = CvtToNm(FormMain.EditDoubleFullScale.Value.AsDouble, FormMain.cbUnits.SelectedIndex, CInt(IIf(FormMain.rbTorqueSensor.Checked, TORQUE_SENSOR, FORCE_SENSOR)))
                 dblMaxADCounts = -dblMaxADCounts
                 dblYValue = dblMaxADCounts * 0.5
-                dblSlope = (dblMaxADCounts - dblYValue) / (sngADCounts(NEG_100_PERCENT_READING) - sngADCounts(NEG_50_PERCENT_READING))
-                dblOffset = dblMaxADCounts - dblSlope * sngADCounts(NEG_100_PERCENT_READING)
+                dblSlope = (dblMaxADCounts - dblYValue) / (dblADCounts(NEG_100_PERCENT_READING) - dblADCounts(NEG_50_PERCENT_READING))
+                dblOffset = dblMaxADCounts - dblSlope * dblADCounts(NEG_100_PERCENT_READING)
                 CalibrationData.NegSlope2 = CSng(dblSlope)
                 CalibrationData.NegOffset2 = CSng(dblOffset)
             End If

@@ -88,23 +88,21 @@ Public Class FormCalData
 
     Private Sub btnUpdateCalDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateCalDate.Click
 
-        Dim FormKeyPad As FormPassword
-        Dim PassWord As String
-        PassWord = CAL_UPDATE_PASSWORD
+        Dim frmPassword As FormPassword
 
-        FormKeyPad = New FormPassword(PassWord)
-        FormKeyPad.ShowDialog()
+        frmPassword = New FormPassword(CAL_UPDATE_PASSWORD)
+        frmPassword.ShowDialog()
 
         ' A cancelled password entry leaves the stored time stamp, the display and the meter
         ' unchanged.
-        If FormKeyPad.DialogResult = Windows.Forms.DialogResult.OK Then
+        If frmPassword.DialogResult = Windows.Forms.DialogResult.OK Then
             ' The new stamp is stored first so the display and the meter both receive the same
             ' value.
             CalibrationData.TimeStamp = GetUSTimeStamp()
             DisplayStringTimeStamp.Value.AsString = ConvertTimeStamp(CalibrationData.TimeStamp)
             SendUpdateCalDate(CalibrationData.TimeStamp)
         End If
-        FormKeyPad.Dispose()
+        frmPassword.Dispose()
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick

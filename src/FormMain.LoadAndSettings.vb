@@ -453,7 +453,6 @@ Partial Public Class FormMain
     ''' passes this value on unchanged.
     ''' </summary>
     Function GetTransducerType() As Integer
-        Dim intTransducerType As Integer = 0
         If rbBridge.Checked Then
             Return BRIDGE_TRANSDUCER_TYPE
         ElseIf rbBrushless.Checked Then

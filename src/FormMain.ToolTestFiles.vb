@@ -19,7 +19,7 @@ Partial Public Class FormMain
     Private Function ReadToolTestFile(ByRef strFileName As String) As Boolean
         Dim strLine As String, strFileVersion As String
         Dim strLineSplit() As String
-        Dim val As Short
+        Dim shtUnits As Short
         Dim SR As StreamReader = Nothing
 
         Try
@@ -94,16 +94,16 @@ Partial Public Class FormMain
             strLineSplit = Split(strLine, vbTab & ";")
 
             ' The sensor type and units share one stored number. Indices 0 to 6 mean units for
-            ' sensor type 0, and 7 and above mean sensor type 1 with units val - 7. For
+            ' sensor type 0, and 7 and above mean sensor type 1 with units shtUnits - 7. For
             ' example, 9 selects sensor type 1 with units index 2.
-            val = Int16.Parse(strLineSplit(0))
-            Select Case val
+            shtUnits = Int16.Parse(strLineSplit(0))
+            Select Case shtUnits
                 Case Is >= NO_OF_TORQUE_SENSOR_UNITS
                     cbToolTestSensorType.SelectedIndex = FORCE_SENSOR
-                    cbToolTestUnits.SelectedIndex = val - NO_OF_TORQUE_SENSOR_UNITS
+                    cbToolTestUnits.SelectedIndex = shtUnits - NO_OF_TORQUE_SENSOR_UNITS
                 Case Else
                     cbToolTestSensorType.SelectedIndex = TORQUE_SENSOR
-                    cbToolTestUnits.SelectedIndex = val
+                    cbToolTestUnits.SelectedIndex = shtUnits
             End Select
 
             strLine = SR.ReadLine
@@ -201,7 +201,7 @@ Partial Public Class FormMain
                     If strLine.Length > 1 Then rtbToolTestComments.Text += strLine + vbNewLine
                 Loop
             Else
-                If Not (Conversion.Val(strFileVersion) < 2504) Then
+                If Not (Val(strFileVersion) < 2504) Then
                     rtbToolTestComments.Clear()
 
                     '  Read remaining comments

@@ -4,7 +4,6 @@ Public Class FormToolTestInfo
 
         Dim i As Integer
         Dim iRow As Integer
-        Dim iColWidth As Integer
 
         ' Adds the new test as the last row; its Delete box starts unticked.
         iRow = FpSpread1.ActiveSheet.RowCount
@@ -14,8 +13,7 @@ Public Class FormToolTestInfo
         FpSpread1.ActiveSheet.Cells(iRow, 3).Value = strToolTestToolSerialNo
         ' Refits every column to its widest content plus 5 after each added row.
         For i = 0 To FpSpread1.ActiveSheet.ColumnCount - 1
-            iColWidth = FpSpread1.ActiveSheet.GetPreferredColumnWidth(i)
-            FpSpread1.ActiveSheet.SetColumnWidth(i, iColWidth + 5)
+            FpSpread1.ActiveSheet.SetColumnWidth(i, CInt(FpSpread1.ActiveSheet.GetPreferredColumnWidth(i)) + 5)
         Next
 
     End Sub
@@ -82,7 +80,7 @@ Public Class FormToolTestInfo
 
     End Sub
 
-    Private Sub FormToolTestNames_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormToolTestInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         GetMeterCalibration()
 
@@ -96,16 +94,16 @@ Public Class FormToolTestInfo
     Public Function DeleteNextToolTest() As Boolean
 
         Dim i As Integer
-        Dim strToolName As String
+        Dim strTestName As String
         Dim strSensorModel As String
         Dim strToolSerialNo As String
 
         For i = 0 To FpSpread1.ActiveSheet.RowCount - 1
             If FpSpread1.ActiveSheet.Cells(i, 0).Value Then       'find row to delete
-                strToolName = FpSpread1.ActiveSheet.Cells(i, 1).Value
+                strTestName = FpSpread1.ActiveSheet.Cells(i, 1).Value
                 strSensorModel = FpSpread1.ActiveSheet.Cells(i, 2).Value
                 strToolSerialNo = FpSpread1.ActiveSheet.Cells(i, 3).Value
-                If USB_Comm.DeleteToolTest(strToolName, strSensorModel, strToolSerialNo) = False Then
+                If USB_Comm.DeleteToolTest(strTestName, strSensorModel, strToolSerialNo) = False Then
                     MsgBox(FormMain.ResMgr.GetString("NoResponseFromMeter", System.Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("DownloadResults", System.Globalization.CultureInfo.CurrentCulture))
                     Return False
                 End If

@@ -119,15 +119,13 @@ Module Meter_Calibration
     ''' </summary>
     Public Sub MeterCalibrationLogic(ByVal NewADCounts As Integer)
         Dim frmPassword As FormPassword
-        Dim strUser As String
 
         ' The Exit Select lines are redundant in VB, because cases never fall through.
         Select Case CalibrationState
             Case CALIBRATION_STATES.IDLE
                 ' The password is asked for on every start. Cancelling the dialog or leaving the
                 ' serial number empty keeps the state IDLE.
-                strUser = METER_CALIBRATION_PASSWORD
-                frmPassword = New FormPassword(strUser)
+                frmPassword = New FormPassword(METER_CALIBRATION_PASSWORD)
                 frmPassword.ShowDialog()
                 If frmPassword.DialogResult = Windows.Forms.DialogResult.OK Then
                     If FormMain.EditStringMeterSerialNo.Value.AsString.Length = 0 Then
@@ -321,7 +319,7 @@ Module Meter_Calibration
     ''' unlike the order of intReadings.
     ''' </summary>
     Private Sub DisplayCalibrationResults()
-        Dim intRow As Integer, intCol As Integer
+        Dim intCol As Integer
         Dim intNewRow As Integer
         intNewRow = FormMain.FpSpread2.ActiveSheet.RowCount
         FormMain.FpSpread2.ActiveSheet.AddRows(intNewRow, 1)
@@ -338,8 +336,7 @@ Module Meter_Calibration
         'Adjust column width
         For intCol = 0 To FormMain.FpSpread2.ActiveSheet.ColumnCount - 1
             ' Preferred width plus 5 pixels of padding per column.
-            intRow = CInt(FormMain.FpSpread2.ActiveSheet.GetPreferredColumnWidth(intCol))
-            FormMain.FpSpread2.ActiveSheet.SetColumnWidth(intCol, intRow + 5)
+            FormMain.FpSpread2.ActiveSheet.SetColumnWidth(intCol, CInt(FormMain.FpSpread2.ActiveSheet.GetPreferredColumnWidth(intCol)) + 5)
         Next
         ' Scrolls so the newest row is visible once the rows exceed the viewport height.
         If FormMain.FpSpread2.ActiveSheet.RowCount > FormMain.FpSpread2.GetViewportPreferredHeight(0) Then
