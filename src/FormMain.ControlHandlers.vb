@@ -6,10 +6,7 @@ Imports System.IO
 Imports FarPoint.Win.Spread
 Imports Iocomp
 Imports Iocomp.Classes
-Imports TorqueMeterInterface_Program.Application_Common
 Imports TorqueMeterInterface_Program.USB_Comm
-Imports TorqueMeterInterface_Program.Tool_Test
-Imports TorqueMeterInterface_Program.Input_Output
 Imports TorqueMeterInterface_Program.Meter_Calibration
 
 Partial Public Class FormMain

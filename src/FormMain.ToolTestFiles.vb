@@ -3,10 +3,6 @@ Imports System.IO
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
 #Region "File Operations"
 
     ''' <summary>

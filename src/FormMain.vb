@@ -1,6 +1,5 @@
 Imports System.Threading
 Imports Iocomp.Classes
-Imports Iocomp.Drawing
 Imports System.Drawing.Printing
 Imports Iocomp.Instrumentation.Standard
 

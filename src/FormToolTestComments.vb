@@ -1,21 +1,11 @@
-#Region "Options and imports"
-
-#End Region
-
-#Region "Namespaces"
-#End Region
-
-#Region "frmToolTestComments"
 Partial Public Class FormToolTestComments
 
-#Region "Form load"
     ''' <summary>
     ''' Replaces the designer's English captions and title with FormMain.ResMgr strings for the
     ''' current culture.
     ''' </summary>
     Private Sub FormToolTestComments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-#Region "Labels"
             lblTestName.Text = FormMain.ResMgr.GetString("TestName", System.Globalization.CultureInfo.CurrentCulture)
             lblTimeStamp.Text = FormMain.ResMgr.GetString("TimeStamp", System.Globalization.CultureInfo.CurrentCulture)
             lblSensorSerialNo.Text = FormMain.ResMgr.GetString("SensorSerialNo", System.Globalization.CultureInfo.CurrentCulture)
@@ -25,10 +15,7 @@ Partial Public Class FormToolTestComments
 
             Me.Text = FormMain.ResMgr.GetString("EnterResultsComments", System.Globalization.CultureInfo.CurrentCulture)
 
-#End Region
-#Region "Buttons"
             btnExit.Text = FormMain.ResMgr.GetString("Exit1", System.Globalization.CultureInfo.CurrentCulture)
-#End Region
 
         Catch ex As Exception
             ' A failed lookup stops the remaining ones, so the captions after it keep their
@@ -37,9 +24,5 @@ Partial Public Class FormToolTestComments
             Exit Sub
         End Try
     End Sub
-#End Region
-
-
 
 End Class
-#End Region

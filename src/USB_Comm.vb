@@ -1,6 +1,5 @@
 Option Explicit On
 
-Imports D2XX_Unit_NET
 Imports System.IO
 Imports Iocomp
 
