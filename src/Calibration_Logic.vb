@@ -882,17 +882,17 @@ Module Calibration_Logic
             ' Nm, slope 0.0005 and offset 0: 10 × 0.02 = 0.2 Nm gives 400 counts, and with a
             ' matching negative fit −0.2 Nm gives −400.
             sngTorqueForce = CSng((CalibrationData.Range * DEADBAND_RANGE))
-            CalibrationData.PosDeadbandCounts = CInt(CSng((sngTorqueForce - CalibrationData.PosOffset1) / CalibrationData.PosSlope1))
+            CalibrationData.PosDeadbandCounts = CInt((sngTorqueForce - CalibrationData.PosOffset1) / CalibrationData.PosSlope1)
 
             sngTorqueForce = -sngTorqueForce
-            CalibrationData.NegDeadbandCounts = CInt(CSng((sngTorqueForce - CalibrationData.NegOffset1) / CalibrationData.NegSlope1))
+            CalibrationData.NegDeadbandCounts = CInt((sngTorqueForce - CalibrationData.NegOffset1) / CalibrationData.NegSlope1)
 
             ' Zero point is the average of the positive and negative counts at zero torque/force
             sngTorqueForce = 0
             ' These are the counts at which each segment-1 line gives zero, and ZeroPoint is their
             ' mean, e.g. 40 and −20 give 10. CInt rounds halves to even, so 5 and 0 give 2.
-            Dim sngPosAtZero As Single = CInt(CSng((sngTorqueForce - CalibrationData.PosOffset1) / CalibrationData.PosSlope1))
-            Dim sngNegAtZero As Single = CInt(CSng((sngTorqueForce - CalibrationData.NegOffset1) / CalibrationData.NegSlope1))
+            Dim sngPosAtZero As Single = CInt((sngTorqueForce - CalibrationData.PosOffset1) / CalibrationData.PosSlope1)
+            Dim sngNegAtZero As Single = CInt((sngTorqueForce - CalibrationData.NegOffset1) / CalibrationData.NegSlope1)
             CalibrationData.ZeroPoint = CInt((sngPosAtZero + sngNegAtZero) / 2.0)
             Return True
 

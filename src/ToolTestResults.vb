@@ -39,8 +39,8 @@ Module ToolTestResults
 
             fileTestReport.WriteLine(FormMain.ResMgr.GetString("TestName", Globalization.CultureInfo.CurrentCulture) + m_strToolTestName)
             fileTestReport.WriteLine(FormMain.ResMgr.GetString("TimeStamp", Globalization.CultureInfo.CurrentCulture) + m_strToolTestTimeStamp)
-            fileTestReport.WriteLine(FormMain.ResMgr.GetString("SensorSerialNo", Globalization.CultureInfo.CurrentCulture) + m_strToolTestSensorSerialNo.ToString)
-            fileTestReport.WriteLine(FormMain.ResMgr.GetString("ToolSerialNo", Globalization.CultureInfo.CurrentCulture) + m_strToolTestToolSerialNo.ToString)
+            fileTestReport.WriteLine(FormMain.ResMgr.GetString("SensorSerialNo", Globalization.CultureInfo.CurrentCulture) + m_strToolTestSensorSerialNo)
+            fileTestReport.WriteLine(FormMain.ResMgr.GetString("ToolSerialNo", Globalization.CultureInfo.CurrentCulture) + m_strToolTestToolSerialNo)
             fileTestReport.WriteLine(FormMain.ResMgr.GetString("StartingDatapoint", Globalization.CultureInfo.CurrentCulture) + m_intToolTestStartingDataPoint.ToString)
             fileTestReport.WriteLine(FormMain.ResMgr.GetString("NoOfDatapoints", Globalization.CultureInfo.CurrentCulture) + m_intToolTestNoOfDataPoints.ToString)
 
