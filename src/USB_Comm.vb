@@ -210,7 +210,7 @@ Module USB_Comm
         TOOL_TEST_WRONG_SENSOR = 8
         TOOL_TEST_NO_SENSOR = 9
         TOOL_TEST_OUT_OF_MEMORY = 10
-        TOOL_TEST_L0W_MEMORY = 11
+        TOOL_TEST_LOW_MEMORY = 11
         TOOL_TEST_STARTED = 12
     End Enum
 
@@ -432,7 +432,7 @@ Module USB_Comm
 
     End Sub
 
-    Private Sub ProcessSetTranducerTypeResponse(ByVal intMeterNo As Integer, _
+    Private Sub ProcessSetTransducerTypeResponse(ByVal intMeterNo As Integer, _
                                                 ByRef strResponse As String)
         Dim intStatus As Integer
         Dim strResponseData() As String
@@ -1157,7 +1157,7 @@ Module USB_Comm
         Const TOOL_TEST_WRONG_SENSOR As String = "Wrong sensor installed"
         Const TOOL_TEST_NO_SENSOR As String = "No sensor installed"
         Const TOOL_TEST_OUT_OF_MEMORY As String = "Out of tool test memory"
-        Const TOOL_TEST_L0W_MEMORY As String = "Warning - tool test memory low"
+        Const TOOL_TEST_LOW_MEMORY As String = "Warning - tool test memory low"
         Const TOOL_TEST_STARTED As String = "Tool test started"
 
         Select Case intStatus
@@ -1181,8 +1181,8 @@ Module USB_Comm
                 Return (TOOL_TEST_NO_SENSOR)
             Case REMOTE_TOOL_TEST_RESPONSE.TOOL_TEST_OUT_OF_MEMORY
                 Return (TOOL_TEST_OUT_OF_MEMORY)
-            Case REMOTE_TOOL_TEST_RESPONSE.TOOL_TEST_L0W_MEMORY
-                Return (TOOL_TEST_L0W_MEMORY)
+            Case REMOTE_TOOL_TEST_RESPONSE.TOOL_TEST_LOW_MEMORY
+                Return (TOOL_TEST_LOW_MEMORY)
             Case REMOTE_TOOL_TEST_RESPONSE.TOOL_TEST_STARTED
                 Return (TOOL_TEST_STARTED)
             Case Else
@@ -1613,7 +1613,7 @@ Module USB_Comm
 
             Case SET_TRANSDUCER_TYPE
 
-                Call ProcessSetTranducerTypeResponse(intMeterNo, strResponse)
+                Call ProcessSetTransducerTypeResponse(intMeterNo, strResponse)
 
             Case DELETE_TOOL_CALIBRATION
 
