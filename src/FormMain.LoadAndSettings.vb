@@ -6,7 +6,6 @@ Partial Public Class FormMain
     Private Sub FormMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim strArg As String = "/cfg"
-        Dim strArgListEntry As String = ""
         Dim Arg As String
         For Each Arg In My.Application.CommandLineArgs
             ' The argument is lowercased first, so "/CFG" or "/Cfg" also turns on configuration

@@ -227,7 +227,6 @@ Module USB_Comm
         Dim intDeviceCount As Integer
         Dim blnSuccess As Boolean = False
         Dim intPortNo As Integer
-        Dim strDeviceList(64) As String
 
         Try
 
