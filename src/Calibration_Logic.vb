@@ -164,14 +164,12 @@ Module Calibration_Logic
         ' The thread culture is switched to en-US only around Now.ToString, so the text is
         ' month-first whatever the PC locale, and it is restored straight after. ConvertTimeStamp
         ' depends on that layout.
-        Dim CultureInfo As System.Globalization.CultureInfo
-        Dim newCultureInfo As System.Globalization.CultureInfo
+        Dim OriginalCulture As System.Globalization.CultureInfo
 
-        CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
-        newCultureInfo = New System.Globalization.CultureInfo("en-us")
-        System.Threading.Thread.CurrentThread.CurrentCulture = newCultureInfo
+        OriginalCulture = System.Threading.Thread.CurrentThread.CurrentCulture
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-us")
         GetUSTimeStamp = (Now.ToString)
-        System.Threading.Thread.CurrentThread.CurrentCulture = CultureInfo
+        System.Threading.Thread.CurrentThread.CurrentCulture = OriginalCulture
 
     End Function
 
@@ -184,7 +182,6 @@ Module Calibration_Logic
         ' Text with fewer than two slashes raises an exception, which is shown, and the input is
         ' returned unchanged.
         Dim TempDate() As String
-        Dim strTemp As String
 
         Try
             If strTimeStamp Is Nothing Or strTimeStamp = String.Empty Then
@@ -194,8 +191,7 @@ Module Calibration_Logic
             If Globalization.CultureInfo.CurrentCulture.EnglishName <> "English (United States)" Then
                 ' MM/DD/YYYY to DD/MM/YYYY
                 TempDate = Split(strTimeStamp, "/", -1, CompareMethod.Binary)
-                strTemp = TempDate(1) & "/" & TempDate(0) & "/" & TempDate(2)
-                strTimeStamp = strTemp
+                strTimeStamp = TempDate(1) & "/" & TempDate(0) & "/" & TempDate(2)
             End If
 
         Catch ex As Exception

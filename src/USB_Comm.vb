@@ -392,7 +392,6 @@ Module USB_Comm
         Dim strStatus() As String
         Dim intStatus As Integer
         Dim strTorque As String
-        Dim strTheCulture As String
 
         strStatus = Split(strResponse, ",")
 
@@ -403,10 +402,9 @@ Module USB_Comm
         FormMain.SevenSegmentIntegerMeterCalADCounts.Value.AsInteger = intStatus
 
         strTorque = strStatus(2)
-        strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         ' The meter always uses a decimal point. Where the decimal separator is a comma it is shown with one, to
         ' match local display.
-        Select Case strTheCulture
+        Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
             Case ","  'Do comma conversion
                 strTorque = strTorque.Replace(".", ",")
         End Select
@@ -568,7 +566,6 @@ Module USB_Comm
 
         Dim intStatus As Integer
         Dim strResponseData() As String
-        Dim strTheCulture As String
 
         strResponseData = Split(strResponse, ",")
 
@@ -582,11 +579,10 @@ Module USB_Comm
                 Call SendData(m_intUSBHandles(m_intCurrentMeter), m_intCurrentMeter, Chr(10) & GET_NEXT_TOOL_TEST_HEADER & Chr(13), MSG_TIMEOUT)
             Case 1
 
-                strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 ' Double.Parse uses the current culture, so in decimal-comma cultures the
                 ' meter's points become commas before parsing. For example, "12.5" is read as
                 ' 12,5.
-                Select Case strTheCulture
+                Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                     Case ","  'Do comma conversion
                         strResponseData(2) = strResponseData(2).Replace(".", ",")
                         strResponseData(3) = strResponseData(3).Replace(".", ",")
@@ -669,7 +665,6 @@ Module USB_Comm
         Dim strResponseData() As String
         Dim intStatus As Integer
         Dim shtUnits As Short
-        Dim strTheCulture As String
         Dim strTemp As String
 
         strResponseData = Split(strResponse, ",")
@@ -725,8 +720,7 @@ Module USB_Comm
             ' Units 0 to 6 are torque units. Units of 7 and up are force units, indexed from 7 in
             ' cbUnits; for example, 9 selects force and index 2.
             shtUnits = Short.Parse(strResponseData(9))
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-            Select Case strTheCulture
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 Case ","  'Do comma conversion
                     strResponseData(8) = strResponseData(8).Replace(".", ",")
             End Select
@@ -753,8 +747,7 @@ Module USB_Comm
 
             CalibrationData.Units = Byte.Parse(strResponseData(9))
 
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-            Select Case strTheCulture
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 Case ","  'Do comma conversion
                     strResponseData(10) = strResponseData(10).Replace(".", ",")
                     strResponseData(11) = strResponseData(11).Replace(".", ",")
@@ -777,7 +770,6 @@ Module USB_Comm
                                                           ByRef strResponse As String)
         Dim strResponseData() As String
         Dim intStatus As Integer
-        Dim strTheCulture As String
 
         strResponseData = Split(strResponse, ",")
 
@@ -786,8 +778,7 @@ Module USB_Comm
         If 0 = intStatus Then
             MsgBox(FormMain.ResMgr.GetString("ErrorReadingSensorCalibrationData2FromSensor", Globalization.CultureInfo.CurrentCulture), MsgBoxStyle.Exclamation, FormMain.ResMgr.GetString("Error1", Globalization.CultureInfo.CurrentCulture))
         Else
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-            Select Case strTheCulture
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 Case ","  'Do comma conversion
                     strResponseData(2) = strResponseData(2).Replace(".", ",")
                     strResponseData(4) = strResponseData(4).Replace(".", ",")
@@ -835,7 +826,6 @@ Module USB_Comm
                                                         ByRef strResponse As String)
         Dim strResponseData() As String
         Dim intStatus As Integer
-        Dim strTheCulture As String
 
         strResponseData = Split(strResponse, ",")
 
@@ -846,8 +836,7 @@ Module USB_Comm
         If intStatus = 1 Then
             'Save to structure
 
-            strTheCulture = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-            Select Case strTheCulture
+            Select Case Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 Case ","  'Do comma conversion
                     strResponseData(5) = strResponseData(5).Replace(".", ",")
                     strResponseData(7) = strResponseData(7).Replace(".", ",")
